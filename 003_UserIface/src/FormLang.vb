@@ -1,0 +1,28 @@
+Public Class FormLang
+
+    Dim sNom() As String
+
+    Sub Init()
+        ReDim sNom(NUM_OBJECT_FORM)
+    End Sub
+
+    Sub setNom(ByVal iPos As Integer, ByVal sText As String)
+        ' Positions at or past NUM_OBJECT_FORM are silently ignored.
+        If iPos < NUM_OBJECT_FORM Then
+            sNom(iPos) = sText
+        End If
+    End Sub
+
+    Function getNom(ByVal iPos As Integer) As String
+        Dim res As String = ""
+        Try
+            ' An unset slot trims to an empty string. An index outside the array, or a call before
+            ' Init, gives "¿?".
+            res = Trim(sNom(iPos))
+        Catch
+            res = "¿?"
+        End Try
+        getNom = res
+    End Function
+    
+End Class
