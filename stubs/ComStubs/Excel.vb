@@ -2,8 +2,6 @@
 ' calls. The workbook is kept in memory and written as SpreadsheetML (XML) when it is saved or
 ' closed with saving; while the application is Visible it is rewritten after each change to
 ' <temp>/ExcelStandIn/Book<n>.xml so what the user would see can be read back.
-Imports System.IO
-Imports System.Xml
 
 Namespace Microsoft.Office.Interop.Excel
 

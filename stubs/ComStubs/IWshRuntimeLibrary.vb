@@ -1,7 +1,6 @@
 ' Stand-in for the Windows Script Host object model COM library (IWshRuntimeLibrary): only the
 ' members the code calls. A shortcut is saved as a small text file of "name=value" lines
 ' describing its target, at the path given.
-Imports System.IO
 
 Namespace IWshRuntimeLibrary
 

@@ -8,7 +8,6 @@
 '   "FileZilla Server.exe" [/start]         FTP server on 127.0.0.1: the IsHome folder is "/", a folder is usable when
 '                                           a Permission names it (or an ancestor with DirSubdirs=1). Users are re-read
 '                                           at every login. Messages go to stdout and "FileZilla Server.log".
-Imports System.Threading
 
 Module FZServer
 

@@ -1,5 +1,5 @@
 ' Stand-in for the per-plotter server pltserver.exe (native Windows, not in the repo). The plotter is simulated
-' inside this program; no device is driven. Contract: notes CONTRACT.md, shared/design/protocol.md.
+' inside this program; no device is driven. Its side of 002 oServer.vb and fwMan.vb, and of 003 trans.vb.
 '
 ' Long-running:  pltserver.exe "<serverFolder>" <multi>
 '   Reads <serverFolder>\CONF\pars.xml (RENNEREN/CONFIG/PORT, KEY, WIDTH) and listens on 127.0.0.1:PORT, one command

@@ -1,8 +1,6 @@
 ' Stand-in for the per-plotter server pltserver.exe: the TCP side (shared/design/protocol.md; no device).
 ' Framing: 1 length byte + ASCII. One command per connection: KEY, word, the word's fields; every reply is built
 ' whole and written with ONE Send (003 trans.RcvMsg reads the body with a single Receive).
-Imports System.Net
-Imports System.Net.Sockets
 
 Module Servidor
     Private sockEscolta As Socket

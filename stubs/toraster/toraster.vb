@@ -9,7 +9,6 @@
 ' ISO: G00 = pen up move, G01 (G02, G03 as a straight line) = pen down, G90 / G91 absolute /
 ' relative, X and Y modal, G04 and G92 blocks do not move; M and other words, ( ) and ; comments
 ' ignored. The "#100" and "#1" suffixes are accepted and not used.
-Imports System.Text.RegularExpressions
 
 Module toraster
 
