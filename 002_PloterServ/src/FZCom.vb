@@ -484,6 +484,7 @@ Module FZCom
                     Dim frm As New frmFilezillaPath
                     frm.init(sDefaultPath)
                     frm.ShowDialog()
+                    sFileZillaPath = frm.getPath()
                 End If
 
             Catch ex As Exception

@@ -44,7 +44,7 @@ Partial Public Class formPhases
         myListBox.SelectedIndex = -1
     End Sub
     Sub UpdateLabelMethod(ByVal s As String)
-        myLabelSteps.Tag = s
+        myLabelSteps.Text = s
     End Sub
 
     Private Sub ButtonStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

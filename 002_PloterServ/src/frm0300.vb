@@ -39,7 +39,7 @@ L0:
 
         c.Items.Clear()
         For Each aFile In files
-            aFiles = Split(aFile, "\")
+            aFiles = aFile.Split("\"c, "/"c)
             c.Items.Add(aFiles(UBound(aFiles)))
         Next
         files = Nothing

@@ -394,7 +394,7 @@ L0:
 
             If iRow >= 0 Then
                 ' Any failure to open Explorer is ignored.
-                Process.Start("explorer.exe", [Base].getServer(iRow).getPath & ctePath.__SUFIX_DIR_TMP)
+                Process.Start("explorer.exe", """" & [Base].getServer(iRow).getPath & ctePath.__SUFIX_DIR_TMP & """")
 
             End If
         Catch ex As Exception

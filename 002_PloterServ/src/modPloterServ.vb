@@ -609,8 +609,8 @@ Module oldVersionsManager
                 Dim FilesPlotters, FilesIncoming As System.Collections.ObjectModel.ReadOnlyCollection(Of String)
 
                 'si existeix el lang folder al path de dades, l'esborrem del tot
-                If System.IO.Directory.Exists(sDataPath & LANG) Then
-                    System.IO.Directory.Delete(sDataPath & LANG, True)
+                If System.IO.Directory.Exists(sDataPath & ctePath.LANG) Then
+                    System.IO.Directory.Delete(sDataPath & ctePath.LANG, True)
                 End If
 
                 FilesPlotters = My.Computer.FileSystem.GetDirectories(sDataPath & SW & PLOTERS)
