@@ -614,7 +614,7 @@ Partial Public Class FRM0600
             FolderToPrint.Tag = 1
             TMR_Incoming.Enabled = True
 
-            FolderToPrint.Image = New System.Drawing.Bitmap(getICOPath() & "\gestio cua\print folder ok.png")
+            FolderToPrint.Image = getICO("\gestio cua\print folder ok.png")
         End If
 
     End Sub
@@ -628,7 +628,7 @@ Partial Public Class FRM0600
         FolderToPrint.Tag = 0
         TMR_Incoming.Enabled = False
 
-        FolderToPrint.Image = New System.Drawing.Bitmap(getICOPath() & "\gestio cua\print folder ko.png")
+        FolderToPrint.Image = getICO("\gestio cua\print folder ko.png")
 
     End Sub
 
@@ -636,7 +636,7 @@ Partial Public Class FRM0600
         'activa botó
         TMR_Refresh.Enabled = True 'timer activat
         TMR_status.Enabled = True
-        ICON_CONNECT.Image = New System.Drawing.Bitmap(getICOPath() & "\indicadors\connect ok.png ")
+        ICON_CONNECT.Image = getICO("\indicadors\connect ok.png")
     End Sub
 
     Public Sub DesactivaAuto()
@@ -646,7 +646,7 @@ Partial Public Class FRM0600
         ' The timers are stopped outside the Try, so a missing image or a failing ShowZeroState
         ' cannot leave them running.
         Try
-            ICON_CONNECT.Image = New System.Drawing.Bitmap(getICOPath() & "\indicadors\NoConnection_anim.gif")
+            ICON_CONNECT.Image = getICO("\indicadors\NoConnection_anim.gif")
             StateLookAndFeel.ShowZeroState(Me)
         Catch ex As Exception
 
@@ -875,19 +875,19 @@ Partial Public Class FRM0600
             base.init()
             StateLookAndFeel.Init(Me, getEstat())
             LoadLanguage()
+            utl.ContextMenuStrip = PPU0600
             ' Every image load shares one Try, so a missing image file skips all the settings
             ' after it without any message.
-            logo.Image = New System.Drawing.Bitmap(getICOPath() & "\distrib\name.png ")
-            utl.ContextMenuStrip = PPU0600
-            ICON_PLT_STATE.Image = New System.Drawing.Bitmap(getICOPath() & "\indicadors\PlotterOff.png")
-            PIC_TINTA_1.Image = New System.Drawing.Bitmap(getICOPath() & "\tinta\UNKNOWN.png")
-            PIC_TINTA_2.Image = New System.Drawing.Bitmap(getICOPath() & "\tinta\UNKNOWN.png")
-            PIC_TINTA_3.Image = New System.Drawing.Bitmap(getICOPath() & "\tinta\UNKNOWN.png")
-            PIC_TINTA_4.Image = New System.Drawing.Bitmap(getICOPath() & "\tinta\UNKNOWN.png")
-            PIC_INCI_1.Image = New System.Drawing.Bitmap(getICOPath() & "\info\ink.png")
-            PIC_INCI_2.Image = New System.Drawing.Bitmap(getICOPath() & "\info\paper in.png")
-            PIC_INCI_3.Image = New System.Drawing.Bitmap(getICOPath() & "\info\paper out.png")
-            PIC_INCI_4.Image = New System.Drawing.Bitmap(getICOPath() & "\info\plt tapa.png")
+            logo.Image = getICO("\distrib\name.png ")
+            ICON_PLT_STATE.Image = getICO("\indicadors\PlotterOff.png")
+            PIC_TINTA_1.Image = getICO("\tinta\UNKNOWN.png")
+            PIC_TINTA_2.Image = getICO("\tinta\UNKNOWN.png")
+            PIC_TINTA_3.Image = getICO("\tinta\UNKNOWN.png")
+            PIC_TINTA_4.Image = getICO("\tinta\UNKNOWN.png")
+            PIC_INCI_1.Image = getICO("\info\ink.png")
+            PIC_INCI_2.Image = getICO("\info\paper in.png")
+            PIC_INCI_3.Image = getICO("\info\paper out.png")
+            PIC_INCI_4.Image = getICO("\info\plt tapa.png")
             ' Placeholder texts shown until ink and paper readings are set.
             LabelInk.Text = "- - - ml"
             LabelPaper.Text = "- - - m"

@@ -431,7 +431,6 @@ Partial Class FRM0600
         Me.lblmessage.Size = New System.Drawing.Size(85, 15)
         Me.lblmessage.TabIndex = 12
         Me.lblmessage.Text = "No messages"
-        Me.lblmessage.Visible = False
         '
         'PlayPause_Msg
         '
@@ -465,7 +464,6 @@ Partial Class FRM0600
         Me.num_miss.Size = New System.Drawing.Size(54, 20)
         Me.num_miss.TabIndex = 10
         Me.num_miss.Text = "         "
-        Me.num_miss.Visible = False
         '
         'nxtMsg
         '

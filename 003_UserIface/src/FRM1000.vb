@@ -118,9 +118,9 @@ error1:
         ' A value of 0 marks a job on the current server, which is drawn in black. Other jobs are
         ' drawn in grey.
         If iState = 0 Then
-            DTG1000.ForeColor = Drawing.Color.Black
+            DTG1000.Rows(i).Cells(j).Style.ForeColor = Drawing.Color.Black
         Else
-            DTG1000.ForeColor = Drawing.Color.Gray
+            DTG1000.Rows(i).Cells(j).Style.ForeColor = Drawing.Color.Gray
         End If
         DTG1000.Rows(i).Cells(j).Value = Trim(sText)
     End Sub

@@ -160,80 +160,80 @@ Partial Public Class FRM0600
     ''' </summary>
     Private Sub icon_EDITFILE_down(sender As Object, e As EventArgs) Handles icon_EDITFILE.MouseDown
 
-        icon_EDITFILE.Image = New System.Drawing.Bitmap(getICOPath() & "\gestio cua\edit_page dis.png")
+        icon_EDITFILE.Image = getICO("\gestio cua\edit_page dis.png")
 
 
     End Sub
     Private Sub icon_EDITFILE_up(sender As Object, e As EventArgs) Handles icon_EDITFILE.MouseUp
         OpcioModificar()
-        icon_EDITFILE.Image = New System.Drawing.Bitmap(getICOPath() & "\gestio cua\edit_page.png")
+        icon_EDITFILE.Image = getICO("\gestio cua\edit_page.png")
     End Sub
 
     Private Sub icon_DELETE_down(sender As Object, e As EventArgs) Handles icon_DELETE.MouseDown
-        icon_DELETE.Image = New System.Drawing.Bitmap(getICOPath() & "\gestio cua\eliminar dis.png")
+        icon_DELETE.Image = getICO("\gestio cua\eliminar dis.png")
 
     End Sub
     Private Sub icon_DELETE_up(sender As Object, e As EventArgs) Handles icon_DELETE.MouseUp
         OpcioEliminar()
-        icon_DELETE.Image = New System.Drawing.Bitmap(getICOPath() & "\gestio cua\eliminar.png")
+        icon_DELETE.Image = getICO("\gestio cua\eliminar.png")
 
     End Sub
 
     Private Sub icon_MOVEUP_down(sender As Object, e As EventArgs) Handles icon_MOVEUP.MouseDown
-        icon_MOVEUP.Image = New System.Drawing.Bitmap(getICOPath() & "\gestio cua\up 35 dis.png")
+        icon_MOVEUP.Image = getICO("\gestio cua\up 35 dis.png")
 
     End Sub
     Private Sub icon_MOVEUP_up(sender As Object, e As EventArgs) Handles icon_MOVEUP.MouseUp
         OpcioMesPrio()
-        icon_MOVEUP.Image = New System.Drawing.Bitmap(getICOPath() & "\gestio cua\up 35.png")
+        icon_MOVEUP.Image = getICO("\gestio cua\up 35.png")
     End Sub
     Private Sub icon_MOVEDOWN_down(sender As Object, e As EventArgs) Handles icon_MOVEDOWN.MouseDown
-        icon_MOVEDOWN.Image = New System.Drawing.Bitmap(getICOPath() & "\gestio cua\down 35 dis.png")
+        icon_MOVEDOWN.Image = getICO("\gestio cua\down 35 dis.png")
 
 
     End Sub
     Private Sub icon_MOVEDOWN_up(sender As Object, e As EventArgs) Handles icon_MOVEDOWN.MouseUp
         OpcioMenysPrio()
-        icon_MOVEDOWN.Image = New System.Drawing.Bitmap(getICOPath() & "\gestio cua\down 35.png")
+        icon_MOVEDOWN.Image = getICO("\gestio cua\down 35.png")
     End Sub
     Private Sub icon_ADDSTOP_down(sender As Object, e As EventArgs) Handles icon_ADDSTOP.MouseDown
-        icon_ADDSTOP.Image = New System.Drawing.Bitmap(getICOPath() & "\gestio cua\stop dis.png")
+        icon_ADDSTOP.Image = getICO("\gestio cua\stop dis.png")
 
     End Sub
     Private Sub icon_ADDSTOP_up(sender As Object, e As EventArgs) Handles icon_ADDSTOP.MouseUp
         OptionChk()
-        icon_ADDSTOP.Image = New System.Drawing.Bitmap(getICOPath() & "\gestio cua\stop.png")
+        icon_ADDSTOP.Image = getICO("\gestio cua\stop.png")
     End Sub
 
     Private Sub icon_ADDCUT_down(sender As Object, e As EventArgs) Handles icon_ADDCUT.MouseDown
-        icon_ADDCUT.Image = New System.Drawing.Bitmap(getICOPath() & "\gestio cua\cut 35 dis.png")
+        icon_ADDCUT.Image = getICO("\gestio cua\cut 35 dis.png")
 
     End Sub
     Private Sub icon_ADDCUT_up(sender As Object, e As EventArgs) Handles icon_ADDCUT.MouseUp
         OptionCut()
-        icon_ADDCUT.Image = New System.Drawing.Bitmap(getICOPath() & "\gestio cua\cut 35.png")
+        icon_ADDCUT.Image = getICO("\gestio cua\cut 35.png")
     End Sub
 
     Private Sub icon_ADDCUTPLUS_down(sender As Object, e As EventArgs) Handles icon_ADDCUTPLUS.MouseDown
-        icon_ADDCUTPLUS.Image = New System.Drawing.Bitmap(getICOPath() & "\gestio cua\cut +dis.png")
+        icon_ADDCUTPLUS.Image = getICO("\gestio cua\cut +dis.png")
 
     End Sub
     Private Sub icon_ADDCUTPLUS_up(sender As Object, e As EventArgs) Handles icon_ADDCUTPLUS.MouseUp
         OptionCutPlus()
-        icon_ADDCUTPLUS.Image = New System.Drawing.Bitmap(getICOPath() & "\gestio cua\cut +.png")
+        icon_ADDCUTPLUS.Image = getICO("\gestio cua\cut +.png")
     End Sub
 
     Private Sub icon_ADDCLEAN_down(sender As Object, e As EventArgs) Handles icon_ADDCLEAN.MouseDown
-        icon_ADDCLEAN.Image = New System.Drawing.Bitmap(getICOPath() & "\gestio cua\clean dis.png")
+        icon_ADDCLEAN.Image = getICO("\gestio cua\clean dis.png")
 
     End Sub
     Private Sub icon_ADDCLEAN_up(sender As Object, e As EventArgs) Handles icon_ADDCLEAN.MouseUp
         OptionClean()
-        icon_ADDCLEAN.Image = New System.Drawing.Bitmap(getICOPath() & "\gestio cua\clean.png")
+        icon_ADDCLEAN.Image = getICO("\gestio cua\clean.png")
     End Sub
 
     Private Sub icon_ZOOM_down(sender As Object, e As EventArgs) Handles icon_ZOOM.MouseDown
-        icon_ZOOM.Image = New System.Drawing.Bitmap(getICOPath() & "\gestio cua\zoom_in 35 dis.png")
+        icon_ZOOM.Image = getICO("\gestio cua\zoom_in 35 dis.png")
 
     End Sub
     Private Sub icon_ZOOM_up(sender As Object, e As EventArgs) Handles icon_ZOOM.MouseUp
@@ -249,16 +249,16 @@ Partial Public Class FRM0600
         Catch ex As Exception
 
         End Try
-        icon_ZOOM.Image = New System.Drawing.Bitmap(getICOPath() & "\gestio cua\zoom_in 35.png")
+        icon_ZOOM.Image = getICO("\gestio cua\zoom_in 35.png")
     End Sub
 
     Private Sub Print_down(sender As Object, e As EventArgs) Handles Print.MouseDown
-        Print.Image = New System.Drawing.Bitmap(getICOPath() & "\preview\print dis.png")
+        Print.Image = getICO("\preview\print dis.png")
 
     End Sub
     Private Sub Print_up(sender As Object, e As EventArgs) Handles Print.MouseUp
         DirectPrint()
-        Print.Image = New System.Drawing.Bitmap(getICOPath() & "\preview\print.png")
+        Print.Image = getICO("\preview\print.png")
     End Sub
 
     ''' <summary>
@@ -276,7 +276,7 @@ Partial Public Class FRM0600
     End Sub
 
     Private Sub FolderToPrint_down(sender As Object, e As EventArgs) Handles FolderToPrint.MouseDown
-        FolderToPrint.Image = New System.Drawing.Bitmap(getICOPath() & "\gestio cua\print folder dis.png")
+        FolderToPrint.Image = getICO("\gestio cua\print folder dis.png")
 
     End Sub
     Private Sub FolderToPrint_up(sender As Object, e As EventArgs) Handles FolderToPrint.MouseUp
@@ -485,35 +485,35 @@ Partial Public Class FRM0600
 
     Private Sub icon_PLAY_down(sender As Object, e As EventArgs) Handles icon_PLAY.MouseDown
 
-        icon_PLAY.Image = New System.Drawing.Bitmap(getICOPath() & "\gestio cua\Button Play_27_anim.gif")
+        icon_PLAY.Image = getICO("\gestio cua\Button Play_27_anim.gif")
     End Sub
 
     Private Sub icon_PLAY_up(sender As Object, e As EventArgs) Handles icon_PLAY.MouseUp
         trans.CanviEstatPlayPause(cte.ORDRE_PLAY)
 
-        icon_PLAY.Image = New System.Drawing.Bitmap(getICOPath() & "\gestio cua\Button Play_27_anim.gif")
+        icon_PLAY.Image = getICO("\gestio cua\Button Play_27_anim.gif")
     End Sub
 
     Private Sub icon_PAUSE_down(sender As Object, e As EventArgs) Handles icon_PAUSE.MouseDown
 
-        icon_PAUSE.Image = New System.Drawing.Bitmap(getICOPath() & "\gestio cua\Button Pause_27_anim.gif")
+        icon_PAUSE.Image = getICO("\gestio cua\Button Pause_27_anim.gif")
     End Sub
 
     Private Sub icon_PAUSE_up(sender As Object, e As EventArgs) Handles icon_PAUSE.MouseUp
         trans.CanviEstatPlayPause(cte.ORDRE_PAUSE)
-        icon_PAUSE.Image = New System.Drawing.Bitmap(getICOPath() & "\gestio cua\Button Pause_27_anim.gif")
+        icon_PAUSE.Image = getICO("\gestio cua\Button Pause_27_anim.gif")
     End Sub
 
     Private Sub icon_CANCEL_down(sender As Object, e As EventArgs) Handles icon_CANCEL.MouseDown
 
-        icon_CANCEL.Image = New System.Drawing.Bitmap(getICOPath() & "\gestio cua\Button Close_27 dis.png")
+        icon_CANCEL.Image = getICO("\gestio cua\Button Close_27 dis.png")
     End Sub
 
     Private Sub icon_CANCEL_up(sender As Object, e As EventArgs) Handles icon_CANCEL.MouseUp
         Dim iPos As Integer
 
         ' Unlike the other buttons, the normal image comes back before the removal runs.
-        icon_CANCEL.Image = New System.Drawing.Bitmap(getICOPath() & "\gestio cua\Button Close_27.png")
+        icon_CANCEL.Image = getICO("\gestio cua\Button Close_27.png")
 
         iPos = iPos1Sel()
         ' A negative position sends -1 to Elimina in place of a job number.
@@ -554,23 +554,23 @@ Partial Public Class FRM0600
     End Sub
 
     Private Sub nxtMsg_down(sender As Object, e As EventArgs) Handles nxtMsg.MouseDown
-        nxtMsg.Image = New System.Drawing.Bitmap(getICOPath() & "\info\Button Fast Forward_27 dis.png")
+        nxtMsg.Image = getICO("\info\Button Fast Forward_27 dis.png")
 
     End Sub
     Private Sub nxtMsg_up(sender As Object, e As EventArgs) Handles nxtMsg.MouseUp
         MaintenanceMessage.nextMiss(num_miss, lblmessage)
-        nxtMsg.Image = New System.Drawing.Bitmap(getICOPath() & "\info\Button Fast Forward_27.png")
+        nxtMsg.Image = getICO("\info\Button Fast Forward_27.png")
 
     End Sub
 
     Private Sub prwMsg_down(sender As Object, e As EventArgs) Handles prvMsg.MouseDown
-        prvMsg.Image = New System.Drawing.Bitmap(getICOPath() & "\info\Button Rewind_27 dis.png")
+        prvMsg.Image = getICO("\info\Button Rewind_27 dis.png")
 
 
     End Sub
     Private Sub prwMsg_up(sender As Object, e As EventArgs) Handles prvMsg.MouseUp
         MaintenanceMessage.prevMiss(num_miss, lblmessage)
-        prvMsg.Image = New System.Drawing.Bitmap(getICOPath() & "\info\Button Rewind_27.png")
+        prvMsg.Image = getICO("\info\Button Rewind_27.png")
 
     End Sub
 
@@ -609,13 +609,13 @@ Partial Public Class FRM0600
     End Sub
 
     Private Sub PlayPauseMsg_down(sender As Object, e As EventArgs) Handles PlayPause_Msg.MouseDown
-        PlayPause_Msg.Image = New System.Drawing.Bitmap(getICOPath() & "\info\PlayPause dis.png")
+        PlayPause_Msg.Image = getICO("\info\PlayPause dis.png")
 
     End Sub
 
     Private Sub PlayPauseMsg_up(sender As Object, e As EventArgs) Handles PlayPause_Msg.MouseUp
         MaintenanceMessage.setEnable(Not MaintenanceMessage.getEnable)
-        PlayPause_Msg.Image = New System.Drawing.Bitmap(getICOPath() & "\info\PlayPause.png")
+        PlayPause_Msg.Image = getICO("\info\PlayPause.png")
     End Sub
 
     Private Sub PIC_INCI_2_Click(sender As Object, e As EventArgs) Handles PIC_INCI_2.Click

@@ -91,7 +91,7 @@ Module JobList
         Seguent = vjo
     End Function
 
-    Function Existeix(ByVal iJob As Integer, ByVal sHost As String, ByVal iPort As Short) As Boolean
+    Function Existeix(ByVal iJob As Integer, ByVal sHost As String, ByVal iPort As Integer) As Boolean
         Dim i, indx As Integer
         Dim exist As Boolean
         Try
@@ -117,7 +117,7 @@ Module JobList
         End Try
     End Function
 
-    Function Job2Name(ByVal iJob As Integer, ByVal sHost As String, ByVal iPort As Short, ByRef sPath As String, ByRef sName As String) As Boolean
+    Function Job2Name(ByVal iJob As Integer, ByVal sHost As String, ByVal iPort As Integer, ByRef sPath As String, ByRef sName As String) As Boolean
         Dim exist As Boolean
         Dim name As String, indx, i As Integer
         Try
@@ -166,7 +166,7 @@ Module JobList
         numEstatsNoTerminals = cnt
     End Function
 
-    Function Update(ByVal iJob As Integer, ByVal sHost As String, ByVal iPort As Short, ByVal iEstat As Integer) As Boolean
+    Function Update(ByVal iJob As Integer, ByVal sHost As String, ByVal iPort As Integer, ByVal iEstat As Integer) As Boolean
         Dim i, indx As Integer, exist As Boolean
 
         exist = False

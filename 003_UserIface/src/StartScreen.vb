@@ -19,7 +19,7 @@ Public NotInheritable Class StartScreen
         'intento cargar el logo del importador
         Try
             ' Any load failure is ignored, leaving the image embedded by the designer.
-            ImageDist.Image = New Bitmap(mData.getICOPath & "\distrib\dist.png ")
+            ImageDist.Image = getICO("\distrib\dist.png ")
         Catch ex As Exception
 
         End Try

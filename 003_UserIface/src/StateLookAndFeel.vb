@@ -29,15 +29,15 @@ Friend Module StateLookAndFeel
         Try
             Select Case iType
                 Case 0 'desconegut o cartutxo no present 
-                    pos.Image = New Bitmap(mData.getICOPath() & "\tinta\NO.png")
+                    pos.Image = getICO("\tinta\NO.png")
                 Case 1 'negre buit 
-                    pos.Image = New Bitmap(mData.getICOPath() & "\tinta\BLACK.png")
+                    pos.Image = getICO("\tinta\BLACK.png")
                 Case 2 ' negre + 
                     ' The level goes into the file name, e.g. BLACK20+.png, so an icon must exist
                     ' for each of 0, 10, 20 … 100.
-                    pos.Image = New Bitmap(mData.getICOPath() & "\tinta\BLACK" & CStr(InkPercentLevel(iCapacity, iConsumption)) & "+.png")
+                    pos.Image = getICO("\tinta\BLACK" & CStr(InkPercentLevel(iCapacity, iConsumption)) & "+.png")
                 Case 3 ' color+
-                    pos.Image = New Bitmap(mData.getICOPath() & "\tinta\RED" & CStr(InkPercentLevel(iCapacity, iConsumption)) & "+.png")
+                    pos.Image = getICO("\tinta\RED" & CStr(InkPercentLevel(iCapacity, iConsumption)) & "+.png")
             End Select
         Catch ex As Exception
 
@@ -170,9 +170,9 @@ ERR_ShowState:
     Private Function marcarWait() As Short
         On Error GoTo ERR_MarcarWait
 
-        frm.ICON_PLT_STATE.Image = New Bitmap(mData.getICOPath & "\indicadors\wait_anim.gif") 'plotter en repos, esperant ordres...
-        frm.icon_PLAY.Image = New Bitmap(mData.getICOPath() & "\gestio cua\Button Play_27 disable.png") 'play desactivat.. cap comanda en marxa
-        frm.icon_PAUSE.Image = New Bitmap(mData.getICOPath() & "\gestio cua\Button Pause_27 disable.png") 'pause desactivat.. cap comanda en marxa
+        frm.ICON_PLT_STATE.Image = getICO("\indicadors\wait_anim.gif") 'plotter en repos, esperant ordres...
+        frm.icon_PLAY.Image = getICO("\gestio cua\Button Play_27 disable.png") 'play desactivat.. cap comanda en marxa
+        frm.icon_PAUSE.Image = getICO("\gestio cua\Button Pause_27 disable.png") 'pause desactivat.. cap comanda en marxa
         frm.icon_PLAY.Enabled = False
         frm.icon_PAUSE.Enabled = False
         frm.icon_CANCEL.Enabled = False
@@ -188,22 +188,22 @@ ERR_MarcarWait:
     Private Function marcarOffLine() As Short
         On Error GoTo ERR_marcarOffLine
 
-        frm.ICON_PLT_STATE.Image = New Bitmap(mData.getICOPath & "\indicadors\plotterNoComunicate.png") 'plotter desconectat de la xarxa
-        frm.icon_PLAY.Image = New Bitmap(mData.getICOPath() & "\gestio cua\Button Play_27 disable.png") 'play desactivat.. cap comanda en marxa
-        frm.icon_PAUSE.Image = New Bitmap(mData.getICOPath() & "\gestio cua\Button Pause_27 disable.png") 'pause desactivat.. cap comanda en marxa
+        frm.ICON_PLT_STATE.Image = getICO("\indicadors\plotterNoComunicate.png") 'plotter desconectat de la xarxa
+        frm.icon_PLAY.Image = getICO("\gestio cua\Button Play_27 disable.png") 'play desactivat.. cap comanda en marxa
+        frm.icon_PAUSE.Image = getICO("\gestio cua\Button Pause_27 disable.png") 'pause desactivat.. cap comanda en marxa
         frm.icon_PLAY.Enabled = False
         frm.icon_PAUSE.Enabled = False
         frm.icon_CANCEL.Enabled = False
 
-        frm.PIC_INCI_1.Image = New Bitmap(mData.getICOPath & "\info\ink.png")
-        frm.PIC_INCI_2.Image = New Bitmap(mData.getICOPath & "\info\paper in.png")
-        frm.PIC_INCI_3.Image = New Bitmap(mData.getICOPath & "\info\paper out.png")
-        frm.PIC_INCI_4.Image = New Bitmap(mData.getICOPath & "\info\plt tapa.png")
+        frm.PIC_INCI_1.Image = getICO("\info\ink.png")
+        frm.PIC_INCI_2.Image = getICO("\info\paper in.png")
+        frm.PIC_INCI_3.Image = getICO("\info\paper out.png")
+        frm.PIC_INCI_4.Image = getICO("\info\plt tapa.png")
 
-        frm.PIC_TINTA_1.Image = New Bitmap(mData.getICOPath & "\tinta\UNKNOWN.png")
-        frm.PIC_TINTA_2.Image = New Bitmap(mData.getICOPath & "\tinta\UNKNOWN.png")
-        frm.PIC_TINTA_3.Image = New Bitmap(mData.getICOPath & "\tinta\UNKNOWN.png")
-        frm.PIC_TINTA_4.Image = New Bitmap(mData.getICOPath & "\tinta\UNKNOWN.png")
+        frm.PIC_TINTA_1.Image = getICO("\tinta\UNKNOWN.png")
+        frm.PIC_TINTA_2.Image = getICO("\tinta\UNKNOWN.png")
+        frm.PIC_TINTA_3.Image = getICO("\tinta\UNKNOWN.png")
+        frm.PIC_TINTA_4.Image = getICO("\tinta\UNKNOWN.png")
 
         Return 0
 ERR_marcarOffLine:
@@ -212,9 +212,9 @@ ERR_marcarOffLine:
 
     Private Function marcarAveria() As Short
         On Error GoTo ERR_MarcarAveria
-        frm.ICON_PLT_STATE.Image = New Bitmap(mData.getICOPath() & "\indicadors\fail_anim.gif")
-        frm.icon_PLAY.Image = New Bitmap(mData.getICOPath() & "\gestio cua\Button Play_27 disable.png")
-        frm.icon_PAUSE.Image = New Bitmap(mData.getICOPath() & "\gestio cua\Button Pause_27 disable.png")
+        frm.ICON_PLT_STATE.Image = getICO("\indicadors\fail_anim.gif")
+        frm.icon_PLAY.Image = getICO("\gestio cua\Button Play_27 disable.png")
+        frm.icon_PAUSE.Image = getICO("\gestio cua\Button Pause_27 disable.png")
         frm.icon_PLAY.Enabled = False
         frm.icon_PAUSE.Enabled = False
         frm.icon_CANCEL.Enabled = False
@@ -224,9 +224,9 @@ ERR_MarcarAveria:
     End Function
     Private Function marcarBusy() As Short
         On Error GoTo ERR_MarcarBusy
-        frm.ICON_PLT_STATE.Image = New Bitmap(mData.getICOPath() & "\indicadors\busy_anim.gif")
-        frm.icon_PLAY.Image = New Bitmap(mData.getICOPath() & "\gestio cua\Button Play_27 disable.png")
-        frm.icon_PAUSE.Image = New Bitmap(mData.getICOPath() & "\gestio cua\Button Pause_27 disable.png")
+        frm.ICON_PLT_STATE.Image = getICO("\indicadors\busy_anim.gif")
+        frm.icon_PLAY.Image = getICO("\gestio cua\Button Play_27 disable.png")
+        frm.icon_PAUSE.Image = getICO("\gestio cua\Button Pause_27 disable.png")
         frm.icon_PLAY.Enabled = False
         frm.icon_PAUSE.Enabled = False
         frm.icon_CANCEL.Enabled = False
@@ -243,9 +243,9 @@ ERR_MarcarBusy:
         Dim iState As Integer
         Dim sJobInPlay As String = String.Empty
         On Error GoTo ERR_MarcarPause
-        frm.ICON_PLT_STATE.Image = New Bitmap(mData.getICOPath() & "\indicadors\pause_anim.gif")
-        frm.icon_PLAY.Image = New Bitmap(mData.getICOPath() & "\gestio cua\Button Play_27.png")
-        frm.icon_PAUSE.Image = New Bitmap(mData.getICOPath() & "\gestio cua\Button Pause_27 disable.png")
+        frm.ICON_PLT_STATE.Image = getICO("\indicadors\pause_anim.gif")
+        frm.icon_PLAY.Image = getICO("\gestio cua\Button Play_27.png")
+        frm.icon_PAUSE.Image = getICO("\gestio cua\Button Pause_27 disable.png")
         frm.PaperSize.Text = CStr(oEstat.getWidth)
         frm.icon_PLAY.Enabled = True
         frm.icon_PAUSE.Enabled = False
@@ -275,9 +275,9 @@ ERR_MarcarPause:
     Private Function marcarPrint(iCpy As Integer, iCpyOk As Integer) As Short
         Dim iState As Integer
         Dim sJobInPlay As String = ""
-        frm.ICON_PLT_STATE.Image = New Bitmap(mData.getICOPath() & "\indicadors\print_anim.gif")
-        frm.icon_PLAY.Image = New Bitmap(mData.getICOPath() & "\gestio cua\Button Play_27 disable.png")
-        frm.icon_PAUSE.Image = New Bitmap(mData.getICOPath() & "\gestio cua\Button Pause_27.png")
+        frm.ICON_PLT_STATE.Image = getICO("\indicadors\print_anim.gif")
+        frm.icon_PLAY.Image = getICO("\gestio cua\Button Play_27 disable.png")
+        frm.icon_PAUSE.Image = getICO("\gestio cua\Button Pause_27.png")
         frm.icon_PLAY.Enabled = False
         frm.icon_PAUSE.Enabled = True
         frm.icon_CANCEL.Enabled = True
@@ -295,9 +295,9 @@ ERR_MarcarPause:
 
     Private Function marcarIncidencia(iCodiInc As Integer, iCpy As Integer, iCpyOk As Integer) As Short
         Dim sJobInPlay As String = ""
-        frm.ICON_PLT_STATE.Image = New Bitmap(mData.getICOPath() & "\indicadors\Warning_anim.gif")
-        frm.icon_PLAY.Image = New Bitmap(mData.getICOPath() & "\gestio cua\Button Play_27 disable.png")
-        frm.icon_PAUSE.Image = New Bitmap(mData.getICOPath() & "\gestio cua\Button Pause_27 disable.png")
+        frm.ICON_PLT_STATE.Image = getICO("\indicadors\Warning_anim.gif")
+        frm.icon_PLAY.Image = getICO("\gestio cua\Button Play_27 disable.png")
+        frm.icon_PAUSE.Image = getICO("\gestio cua\Button Pause_27 disable.png")
         frm.icon_PLAY.Enabled = False
         frm.icon_PAUSE.Enabled = False
         frm.icon_CANCEL.Enabled = False
@@ -316,29 +316,29 @@ ERR_MarcarPause:
         ' SubEstat is a bit mask: 1 cartridge, 2 paper out, 4 paper in, 8 cover. For example, 6
         ' raises both paper warnings and shows cartridge and cover as OK.
         If iCodiInc And 1 Then
-            frm.PIC_INCI_1.Image = New Bitmap(mData.getICOPath() & "\info\NoCartridge_anim.gif")
+            frm.PIC_INCI_1.Image = getICO("\info\NoCartridge_anim.gif")
         Else
             frm.PIC_INCI_1.Visible = True
-            frm.PIC_INCI_1.Image = New Bitmap(mData.getICOPath() & "\info\cartutxo ok.png")
+            frm.PIC_INCI_1.Image = getICO("\info\cartutxo ok.png")
         End If
         If iCodiInc And 2 Then
-            frm.PIC_INCI_2.Image = New Bitmap(mData.getICOPath() & "\info\PaperOutKO_anim.gif")
+            frm.PIC_INCI_2.Image = getICO("\info\PaperOutKO_anim.gif")
         Else
             frm.PIC_INCI_2.Visible = True
-            frm.PIC_INCI_2.Image = New Bitmap(mData.getICOPath() & "\info\treure paper ok.png")
+            frm.PIC_INCI_2.Image = getICO("\info\treure paper ok.png")
         End If
         If iCodiInc And 4 Then
-            frm.PIC_INCI_3.Image = New Bitmap(mData.getICOPath() & "\info\PaperInKO_anim.gif")
+            frm.PIC_INCI_3.Image = getICO("\info\PaperInKO_anim.gif")
             Dim FRM_1200 As New FRM1200
         Else
             frm.PIC_INCI_3.Visible = True
-            frm.PIC_INCI_3.Image = New Bitmap(mData.getICOPath() & "\info\posar paper ok.png")
+            frm.PIC_INCI_3.Image = getICO("\info\posar paper ok.png")
         End If
         If iCodiInc And 8 Then
-            frm.PIC_INCI_4.Image = New Bitmap(mData.getICOPath() & "\info\ploterCoverKO_anim.gif")
+            frm.PIC_INCI_4.Image = getICO("\info\ploterCoverKO_anim.gif")
         Else
             frm.PIC_INCI_4.Visible = True
-            frm.PIC_INCI_4.Image = New Bitmap(mData.getICOPath() & "\info\tapa tancada.png")
+            frm.PIC_INCI_4.Image = getICO("\info\tapa tancada.png")
         End If
         Return 0
 
@@ -349,10 +349,10 @@ ERR_MarcarPause:
         frm.PIC_INCI_2.Visible = True
         frm.PIC_INCI_3.Visible = True
         frm.PIC_INCI_4.Visible = True
-        frm.PIC_INCI_1.Image = New Bitmap(mData.getICOPath() & "\info\cartutxo ok.png")
-        frm.PIC_INCI_2.Image = New Bitmap(mData.getICOPath() & "\info\treure paper ok.png")
-        frm.PIC_INCI_3.Image = New Bitmap(mData.getICOPath() & "\info\posar paper ok.png")
-        frm.PIC_INCI_4.Image = New Bitmap(mData.getICOPath() & "\info\tapa tancada.png")
+        frm.PIC_INCI_1.Image = getICO("\info\cartutxo ok.png")
+        frm.PIC_INCI_2.Image = getICO("\info\treure paper ok.png")
+        frm.PIC_INCI_3.Image = getICO("\info\posar paper ok.png")
+        frm.PIC_INCI_4.Image = getICO("\info\tapa tancada.png")
         Return 0
     End Function
 

@@ -216,12 +216,12 @@ Module XMLDataFiles
 
         If Node Is Nothing Then Return sDefaultValue
 
-        vAttribute = Node.Attributes.Item(XML_CONFIG_ATTR_MIN)
+        vAttribute = Node.Attributes(XML_CONFIG_ATTR_MIN)
         If Not vAttribute Is Nothing Then
             sMin = vAttribute.InnerText
         End If
 
-        vAttribute = Node.Attributes.Item(XML_CONFIG_ATTR_MAX)
+        vAttribute = Node.Attributes(XML_CONFIG_ATTR_MAX)
         If Not vAttribute Is Nothing Then
             sMax = vAttribute.InnerText
         End If

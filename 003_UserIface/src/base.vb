@@ -209,7 +209,7 @@ Module base
     ''' Builds a dialog filter of the form "Name|*.a;*.b". When bAdd is set, the new entry is
     ''' appended to the existing filter after a "|".
     ''' </summary>
-    Public Sub setFilter2Dialog(ByVal oD As OpenFileDialog, ByVal iType As Integer, ByVal bAdd As Boolean)
+    Public Sub setFilter2Dialog(ByVal oD As OpenFileDialog, ByVal iType As Integer, Optional ByVal bAdd As Boolean = False)
         Dim sFilter As String
         Dim sArray() As String
 
@@ -225,7 +225,7 @@ Module base
 
         sFilter = sFilter & oDefault.getExtensions().consulta(iType).getNom() & "|"
 
-        sArray = Split(oDefault.getExtensions().consulta(iType).getPoss(), ",")
+        sArray = Split(Replace(oDefault.getExtensions().consulta(iType).getPoss(), " ", ""), ",")
         ' Patterns are taken from the first item up to, but not including, the last split item.
         ' For example, "jpg,png," gives "*.jpg;*.png".
         If UBound(sArray) > 0 Then
@@ -423,19 +423,19 @@ Module base
     End Function
 
     Function preRasteritza(ByVal sFile As String, ByVal o As oInfoUp) As Boolean
-        preRasteritza = execPreRasteritza(sFile, sDataPath & TMP, FONT, PRERASTER_NAME, o)
+        preRasteritza = execPreRasteritza(sFile, sDataPath & TMP, cte.FONT, PRERASTER_NAME, o)
 
     End Function
     Function NewpreRasteritza(ByVal sFile As String, ByVal o As oInfoUp) As Boolean
         Dim r As Boolean = False
         Try
 
-            r = execNewPreRasteritza(sFile, sDataPath & TMP, FONT, PRERASTER_NAME, o)
+            r = execNewPreRasteritza(sFile, sDataPath & TMP, cte.FONT, PRERASTER_NAME, o)
 
             ' Success also requires the output file to exist and to be at least 40 bytes long. A
             ' shorter file counts as a failed run.
-            If My.Computer.FileSystem.FileExists(sDataPath & TMP & "\" & FONT & EXTENSION_PRERASTER) And r Then
-                If My.Computer.FileSystem.GetFileInfo(sDataPath & TMP & "\" & FONT & EXTENSION_PRERASTER).Length >= 40 Then
+            If My.Computer.FileSystem.FileExists(sDataPath & TMP & "\" & cte.FONT & EXTENSION_PRERASTER) And r Then
+                If My.Computer.FileSystem.GetFileInfo(sDataPath & TMP & "\" & cte.FONT & EXTENSION_PRERASTER).Length >= 40 Then
 
 
                 Else

@@ -224,9 +224,9 @@ Public Class clsExcelReport
                     ' AB.
                     If intColumn >= 26 Then
                         intColumn = intColumn - 26
-                        intColumnArr(intIndex) = "A" & Chr$(intColumn + 65)
+                        intColumnArr(intIndex) = "A" & Chr(intColumn + 65)
                     Else
-                        intColumnArr(intIndex) = Chr$(intColumn + 65)
+                        intColumnArr(intIndex) = Chr(intColumn + 65)
                     End If
                     'This line bolds the sum, see the code below too
                     xlsWs.Cells(rs.RecordCount + 6, intColumnArr(intIndex)).Font.Bold = 1

@@ -219,6 +219,30 @@ Public Class cte
     End Sub
 #End Region
 
+    ' -----------------------------------------------
+    '       CODIS DE RETORN (index de missatge de mMsgs)
+    ' -----------------------------------------------
+    Public Const OK As Integer = 0
+    Public Const ERR_NO_XARXA As Integer = 18
+    Public Const ERR_ACTUALISAR As Integer = 29
+    Public Const ERR_NO_DADES_MARCADA As Integer = 30
+    Public Const ERR_CLIENT_RECV As Integer = 31
+    Public Const ERR_CLIENT_SEND As Integer = 33
+    Public Const ERR_FTP_SEND As Integer = 34
+    Public Const ERR_SERVER_LOAD_BLOCK As Integer = 111
+    Public Const ERR_SERVER_INS_DATA As Integer = 112
+    Public Const ERR_SERVER_NOT_EXIST As Integer = 113
+    Public Const ERR_SERVER_IO As Integer = 114
+    Public Const ERR_SERVER_NOT_UNIQUE_ID As Integer = 115
+    Public Const ERR_SERVER_SIZE_TOO_BIG As Integer = 117
+    Public Const ERR_SERVER_NOT_EXIST_11_0912 As Integer = 118
+    Public Const ERR_SERVER_UNKNOWN As Integer = 120
+
+    ' tipus de dades enviades (= oInfoUp.TYPE_OF_DATA_*)
+    Public Const DATATYPE_VECTOR As Integer = oInfoUp.TYPE_OF_DATA_SOURCE
+    Public Const DATATYPE_PRERASTER As Integer = oInfoUp.TYPE_OF_DATA_TMP
+    Public Const DATATYPE_RASTER As Integer = oInfoUp.TYPE_OF_DATA_RASTER
+
 #Region " Propietats "
     ' --------------------------------------------------------
     '     Directoris

@@ -82,7 +82,7 @@ Module fotografia
     ''' Returns False when reading or drawing fails, leaving the previous image shown. A file that
     ''' cannot be opened throws from the FileStream line, outside the Try, to the caller.
     ''' </summary>
-    Public Function DibuixaFigura(ByVal lsName As String, ByVal bZoom As Boolean) As Boolean
+    Public Function DibuixaFigura(ByVal lsName As String, Optional ByVal bZoom As Boolean = False) As Boolean
         Dim iChar1 As Byte
         Dim iFloat As Single
         Dim xmin As Integer

@@ -44,12 +44,11 @@ e0:
         Dim s_path As String 'directorio de idiomas
         Dim file As String ' cada fila del primer array
         Dim file_Array() As String ' el primer array transformado en el array del recortado
-        s_path = sAppPath & "\LANG" & s
+        s_path = sAppPath & cte.LANG & s
         file_Array = System.IO.Directory.GetFiles(s_path, "*.*")
         c.Items.Clear()
         For Each file In file_Array
-            s_Array = Split(file, "\")
-            c.Items.Add(s_Array(UBound(s_Array)))
+            c.Items.Add(System.IO.Path.GetFileName(file))
         Next file
         file_Array = Nothing
         If selected = 0 Then

@@ -40,7 +40,7 @@ Public Class lang
         sLine = objReader.ReadLine()
 
         'Rec de l'arxiu
-        While objReader.Peek() <> -1
+        While sLine IsNot Nothing
 
             'Separa registre
             sTrocos = Split(sLine, "#")
@@ -166,7 +166,7 @@ ErrCarregaLang:
             sLine = objReader.ReadLine()
 
             'Rec de l'arxiu
-            While objReader.Peek() <> -1
+            While sLine IsNot Nothing
 
                 'Separa registre
                 sTrocos = Split(sLine, "#")

@@ -31,6 +31,14 @@ Module mData
         getICOPath = sAppPath & "\ICO"
     End Function
 
+    ''' <summary>
+    ''' Icona de la carpeta ICO. El nom es dona amb "\" com a Windows; el carregador d'imatges
+    ''' obre el camí tal qual, així que els separadors passen als del sistema i es treu l'espai final.
+    ''' </summary>
+    Function getICO(ByVal sName As String) As Bitmap
+        Return New Bitmap((getICOPath() & sName.TrimEnd()).Replace("\", Path.DirectorySeparatorChar))
+    End Function
+
 #End Region
 
 #Region "BasicI/O"
@@ -97,6 +105,19 @@ Module mData
 
     End Function
 
+    ''' <summary>
+    ''' Compte d'una connexió: la seva carpeta de cua (incoming\nom) i la de patrons a dins.
+    ''' </summary>
+    Public Function createNewAccount(ByVal sName As String) As Integer
+        Dim retorna As Integer = 0
+        Try
+            Directory.CreateDirectory(sDataPath & cte.INCOMING & "\" & sName & cte.PATTERNFOLDER)
+        Catch ex As Exception
+            retorna = -1
+        End Try
+        Return retorna
+    End Function
+
     Private Function CleanTemporaryFolder() As Integer
         Dim retorna As Integer = 0
         Dim sDir As String = sDataPath & cte.TMP
@@ -104,9 +125,9 @@ Module mData
             If (Directory.Exists(sDir)) Then
                 For Each f As String In Directory.GetFiles(sDir)
                     ' Files ending in ".dat" and the prerasters file are kept. EndsWith compares
-                    ' case-sensitively, while the prerasters path is compared ignoring case.
+                    ' case-sensitively, while the prerasters name is compared ignoring case.
                     If Not f.EndsWith(".dat") Then
-                        If String.Compare(f.ToUpper, (sDir & "\" & cte.PRERASTER_NAME).ToUpper) <> 0 Then
+                        If String.Compare(Path.GetFileName(f).ToUpper, cte.PRERASTER_NAME.ToUpper) <> 0 Then
                             File.Delete(f)
                         End If
                     End If
@@ -341,9 +362,9 @@ Module mData
     Public Function Path2FileName(ByVal sPath As String) As String
         Dim retorna As String
         Try
-            ' Only '\' separates segments. "C:\a\plot.plt" gives "PLOT.PLT", and a path without
-            ' '\' comes back whole, upper-cased.
-            Dim a() As String = Split(sPath, "\", , CompareMethod.Binary)
+            ' '\' and '/' separate segments. "C:\a\plot.plt" gives "PLOT.PLT", and a path without
+            ' either comes back whole, upper-cased.
+            Dim a() As String = Split(sPath.Replace("/", "\"), "\", , CompareMethod.Binary)
             retorna = UCase(a(UBound(a)))
         Catch ex As Exception
             retorna = ""

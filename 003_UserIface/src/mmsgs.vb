@@ -92,6 +92,14 @@ Module mMsgs
     Public Const PROCES_COMP_DONE As Integer = 173
     Public Const PROCES_COMP_ERROR As Integer = 174
     Public Const NO_MISS As Integer = 160
+
+    'estats de calibració (frmCalibrate)
+    Public Enum CST_TXT
+        CALIBRATION_STATE_UNDEF = 125
+        CALIBRATION_STATE_IN_PROGRESS = 126
+        CALIBRATION_STATE_CALIBRATED = 127
+        CALIBRATION_STATE_DEFAULT = 128
+    End Enum
     ''' <summary>
     ''' Valid indexes run from 0 to MAX_POS (201 entries). The last entry is also the text for any
     ''' code outside that range.

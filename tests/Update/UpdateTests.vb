@@ -6,7 +6,7 @@ Imports Update
 ''' under XDG_DATA_HOME, pointed at the media folder.
 ''' </summary>
 Public Class UpdateTests
-    Private Shared ReadOnly sRepo As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(UpdateTests).Assembly.Location), "..", "..", "..", ".."))
+    Private Shared ReadOnly sRepo As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(New Uri(GetType(UpdateTests).Assembly.CodeBase).LocalPath), "..", "..", "..", ".."))
     Private ReadOnly sMedia As String = Path.Combine(Path.GetTempPath(), "update-media-" & Guid.NewGuid.ToString("N"))
 
     Public Sub New()
