@@ -65,8 +65,10 @@ Partial Public Class formPhases
 
         progress = New threadControl(Me)
 
-        ' This runs on the worker thread, so the message boxes below are not owned by the form.
         retCode = progress.Run()
+        ' The message boxes go to the form's thread: under Mono a message box on this worker thread
+        ' hangs the program once the main window's timer scrolls its log (one X connection, two readers).
+        Me.Invoke(Sub()
 
         ' Codes not listed here, such as 1 to 30 other than 26, or negative values, show no
         ' message.
@@ -79,6 +81,7 @@ Partial Public Class formPhases
         ElseIf retCode = 26 Then
             MsgBox("Cannot program UWP. Hardware test is not passed. Firmware cannot be set." & vbNewLine & "Contact service to solve the issue.")
         End If
+        End Sub)
 
 
     End Sub

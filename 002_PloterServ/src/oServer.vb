@@ -161,7 +161,7 @@ Public Class oServer
         Dim bFound As Boolean = False
         For Each p As Process In Process.GetProcesses()
             Try
-                If String.Compare(p.ProcessName, name, True) = 0 Then
+                If String.Compare(NomPrograma(p), name, True) = 0 Then
                     bFound = True
                     If bKill Then p.Kill()
                 End If
@@ -169,5 +169,21 @@ Public Class oServer
             End Try
         Next
         Return bFound
+    End Function
+
+    ''' <summary>
+    ''' Nom del programa d'un procés. Sota Mono un .exe manejat es diu "mono-sgen": el programa és el
+    ''' primer .exe de la seva línia d'ordres.
+    ''' </summary>
+    Private Shared Function NomPrograma(ByVal p As Process) As String
+        Dim sCmd As String = "/proc/" & p.Id & "/cmdline"
+        If p.ProcessName.StartsWith("mono") AndAlso IO.File.Exists(sCmd) Then
+            For Each s As String In IO.File.ReadAllText(sCmd).Split(ChrW(0))
+                If s.EndsWith(".exe", StringComparison.OrdinalIgnoreCase) Then
+                    Return IO.Path.GetFileNameWithoutExtension(s.Replace("\", "/"))
+                End If
+            Next
+        End If
+        Return p.ProcessName
     End Function
 End Class

@@ -56,6 +56,8 @@ e0:
         Else
             c.SelectedIndex = selected
         End If
+        ' the language in use is shown selected, so Accept keeps it
+        If c.FindStringExact(getProgSettings.getLanguage) > 0 Then c.SelectedIndex = c.FindStringExact(getProgSettings.getLanguage)
 
 e0:
     End Sub

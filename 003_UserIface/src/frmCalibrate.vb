@@ -402,6 +402,9 @@ Public Class frmCalibrate
 #Region "timer Tick"
     Private Sub TMR_Calibration_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TMR_Calibration.Tick
         times = times + 1
+        ' the state is read from the plotter here: the one FRM0600's refresh kept can still be
+        ' the one from before the command, and would end the wait at once
+        If trans.isDisponible Then trans.Actualitza(FRM0600)
         refreshCalibrationState()
     End Sub
 #End Region

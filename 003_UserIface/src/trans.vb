@@ -1406,7 +1406,7 @@ Module trans
 
             tancar_connexio_Cua(sock)
 
-            If iErr <> cte.OK And String.Compare(sAuxInfo, "00") = 0 Then
+            If iErr = cte.OK Then
                 iErr = proto2Msg(sAuxInfo)
             End If
 
@@ -1447,7 +1447,7 @@ Module trans
 
             tancar_connexio_Cua(sock)
 
-            If iErr <> cte.OK And String.Compare(sAuxInfo, "00") = 0 Then
+            If iErr = cte.OK Then
                 iErr = proto2Msg(sAuxInfo)
             End If
 

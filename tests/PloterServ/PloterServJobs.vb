@@ -130,10 +130,20 @@ Public Class PloterServJobs
 
     <Fact>
     Public Sub SetDefaultSettingsRecreatesDefaultServer()
-        e.NouServidor("PLT2", "22222")
+        Dim s As oServer = e.NouServidor("PLT2", "22222")
+        Dim iPort As Integer = e.PortLliure(1)
+        s.StartServer(False)
+        Assert.Equal(10, EntornPS.Espera(s, 10))
         Using d As New Dialogs("Yes")
             e.Main.MNU_SetDefSettings.PerformClick()
         End Using
+        ' its running server is shut down with the folders
+        Threading.Thread.Sleep(500)
+        Try
+            Assert.Throws(Of SocketException)(Function() New TcpClient("127.0.0.1", iPort))
+        Finally
+            s.StopServer()
+        End Try
         Assert.False(Directory.Exists(e.SW("PLOTERS/PLT2")))
         Assert.True(File.Exists(e.SW("PLOTERS/UWP-DEFAULT/CONF/pars.xml")))
         Assert.Equal(1, Base.getNumServers)

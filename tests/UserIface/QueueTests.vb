@@ -130,22 +130,22 @@ Public Class UserIfaceQueue
 
     <Fact>
     Public Sub Q4_MarkersAfterSelectedJobAndFirst()
-        Assert.Equal(0, Envia("q3.plt"))
+        Assert.Equal(0, Envia("q4.plt"))
         UI.trans.Actualitza(f)
-        Dim iRow As Integer = Fila("Q3.PLT")
+        Dim iRow As Integer = Fila("Q4.PLT")
         Selecciona(iRow)
         Assert.Equal(0, UI.trans.ChkTall())
         UI.trans.Actualitza(f)
-        Assert.Equal(UI.cte.TIPUS_MARCADA_TALL, UI.trans.getLastPartialInfo(Fila("Q3.PLT") + 1).getTipusMarcada)
+        Assert.Equal(UI.cte.TIPUS_MARCADA_TALL, UI.trans.getLastPartialInfo(Fila("Q4.PLT") + 1).getTipusMarcada)
 
         ' a marker row is edited in FRM0300
         Dim m As New UI.FRM0300
-        m.setPars(UI.trans.getLastPartialInfo(Fila("Q3.PLT") + 1))
+        m.setPars(UI.trans.getLastPartialInfo(Fila("Q4.PLT") + 1))
         m.Show()
         m.CMB_Marker.SelectedIndex = 3
         m.ButtonAccept.PerformClick()
         UI.trans.Actualitza(f)
-        Assert.Equal(UI.cte.TIPUS_MARCADA_CLEAN, UI.trans.getLastPartialInfo(Fila("Q3.PLT") + 1).getTipusMarcada)
+        Assert.Equal(UI.cte.TIPUS_MARCADA_CLEAN, UI.trans.getLastPartialInfo(Fila("Q4.PLT") + 1).getTipusMarcada)
 
         f.utl.ClearSelection()
         Dim n As Integer = f.utl.RowCount
@@ -196,5 +196,18 @@ Public Class UserIfaceQueue
         Assert.Equal(0, UI.trans.DefaultCalibration())
         UI.trans.Actualitza(f)
         Assert.InRange(UI.base.getEstat.getCalibrationState, 0, 3)
+        ' once calibrated to default, a new calibration is followed from the plotter: the first
+        ' tick of the form's poll does not end on the default state kept from before
+        Threading.Thread.Sleep(3200)
+        UI.trans.Actualitza(f)
+        Assert.Equal(3, UI.base.getEstat.getCalibrationState)
+        Dim c As New UI.frmCalibrate
+        c.Show()
+        c.WidthDesired.Text = "1000" : c.WidthMeasured.Text = "995"
+        c.HeightDesired.Text = "1000" : c.HeightMeasured.Text = "1004"
+        c.Button_Calibrate.PerformClick()
+        GetType(UI.frmCalibrate).GetMethod("TMR_Calibration_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {Nothing, EventArgs.Empty})
+        Assert.Equal(UI.mMsgs.getText(UI.mMsgs.CST_TXT.CALIBRATION_STATE_IN_PROGRESS), c.LBL_CalibrateState.Text)
+        c.Close()
     End Sub
 End Class

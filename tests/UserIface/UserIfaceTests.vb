@@ -143,6 +143,23 @@ Public Class UserIfaceJobs
         d2.CBUnits.SelectedIndex = 0
         d2.ButtonAccept.PerformClick()
         Assert.Equal("mm", UI.base.getProgSettings.getUnits)
+        ' with two languages the one in use is shown, whatever the order of the files
+        Dim sCopy As String = UI.base.sAppPath & "/lang/prog/ZTEST.LANG"
+        File.Copy(UI.base.sAppPath & "/lang/prog/ENGLISH.LANG", sCopy, True)
+        Try
+            Dim d3 As New UI.FRM0400
+            d3.Show()
+            Dim sLast As String = CStr(d3.CBLanguage.Items(d3.CBLanguage.Items.Count - 1))
+            d3.Close()
+            UI.base.getProgSettings.setLanguage(sLast)
+            Dim d4 As New UI.FRM0400
+            d4.Show()
+            Assert.Equal(sLast, CStr(d4.CBLanguage.SelectedItem))
+            d4.Close()
+        Finally
+            UI.base.getProgSettings.setLanguage("ENGLISH.LANG")
+            File.Delete(sCopy)
+        End Try
         ' both language files are read to their last line
         Assert.Equal("Incident 31", UI.base.getLang.getFormLang(13).getNom(31))
         Assert.Equal("Unknown error", UI.mMsgs.getText(200, False))
