@@ -24,6 +24,8 @@ Public Class EntornPS
                           .Replace("<FILEZILLAPATH></FILEZILLAPATH>", "<FILEZILLAPATH>" & If(sFZPath, sFZ) & "</FILEZILLAPATH>"))
         cte.MODE_TEST = False
         Base.setServerState(cte.SERVER_STATE_RUNNING)
+        ' the log empties itself at 62 lines: each test starts with an empty one
+        Main.LST0100.Items.Clear()
         Base.Init()
     End Sub
 
