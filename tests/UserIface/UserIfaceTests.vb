@@ -197,8 +197,8 @@ Public Class UserIfaceJobs
         UserIfaceStart.Main.Equals(Nothing)
         Dim a As New UI.About
         a.Show()
-        Assert.Equal("Version " & UI.cte.VERSION, a.LBL_Version.Text)
-        Assert.Contains("sampledealer", a.LBL_Dealer.Text)
+        Assert.Equal("Version " & UI.cte.VERSION, a.LBL0002.Text)
+        Assert.Contains("sampledealer", a.LBL0003.Text)
         a.Close()
     End Sub
 End Class
