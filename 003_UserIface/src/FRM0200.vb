@@ -112,13 +112,7 @@ Public Class FRM0200
     End Sub
 
     Private Sub FRM0200_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim oFormLang As FormLang = base.getLang.getFormLang(2)
-        Dim aCtrl() As Control = {Me, LBL0200, LBL0201, LBL0202, LBL0203, LBL0204, LBL0205, LBL0206, LBL0207, LBL0208,
-                                  CHK_Notch, CHK_Split, CHK_Direction, CHK_InkBalance, ButtonAccept, ButtonCancel}
-        Dim i As Integer
-        ' una traducció buida conserva el text del dissenyador
-        For i = 0 To aCtrl.Length - 1
-            If String.Compare(oFormLang.getNom(i), "") <> 0 Then aCtrl(i).Text = oFormLang.getNom(i)
-        Next
+        base.getLang.getFormLang(2).Aplica({Me, LBL0200, LBL0201, LBL0202, LBL0203, LBL0204, LBL0205, LBL0206, LBL0207, LBL0208,
+                                  CHK_Notch, CHK_Split, CHK_Direction, CHK_InkBalance, ButtonAccept, ButtonCancel})
     End Sub
 End Class

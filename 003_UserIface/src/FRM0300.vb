@@ -43,12 +43,6 @@ Public Class FRM0300
     End Sub
 
     Private Sub FRM0300_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim oFormLang As FormLang = base.getLang.getFormLang(3)
-        Dim aCtrl() As Control = {Me, LBL0300, LBL0301, ButtonAccept, ButtonCancel}
-        Dim i As Integer
-        ' una traducció buida conserva el text del dissenyador
-        For i = 0 To aCtrl.Length - 1
-            If String.Compare(oFormLang.getNom(i), "") <> 0 Then aCtrl(i).Text = oFormLang.getNom(i)
-        Next
+        base.getLang.getFormLang(3).Aplica({Me, LBL0300, LBL0301, ButtonAccept, ButtonCancel})
     End Sub
 End Class

@@ -79,13 +79,7 @@ Public Class FRM0500
     End Sub
 
     Private Sub FRM0500_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim oFormLang As FormLang = base.getLang.getFormLang(5)
-        Dim aCtrl() As Control = {Me, LBL0500, LBL0501, LBL0502, LBL0503, LBL0504, LBL0505, LBL0506, LBL0507, LBL0508, LBL0509,
-                                  CHK_AutoRotate, CHK_Notch, CHK_Split, CHK_Direction, CHK_InkBalance, CHK_SaveInk, ButtonAccept, ButtonCancel}
-        Dim i As Integer
-        ' una traducció buida conserva el text del dissenyador
-        For i = 0 To aCtrl.Length - 1
-            If String.Compare(oFormLang.getNom(i), "") <> 0 Then aCtrl(i).Text = oFormLang.getNom(i)
-        Next
+        base.getLang.getFormLang(5).Aplica({Me, LBL0500, LBL0501, LBL0502, LBL0503, LBL0504, LBL0505, LBL0506, LBL0507, LBL0508, LBL0509,
+                                  CHK_AutoRotate, CHK_Notch, CHK_Split, CHK_Direction, CHK_InkBalance, CHK_SaveInk, ButtonAccept, ButtonCancel})
     End Sub
 End Class

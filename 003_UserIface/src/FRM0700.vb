@@ -79,12 +79,6 @@ Public Class FRM0700
     End Sub
 
     Private Sub FRM0700_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim oFormLang As FormLang = base.getLang.getFormLang(7)
-        Dim aCtrl() As Control = {Me, LBL0700, LBL0701, LBL0702, LBL0703, ButtonAccept, ButtonCancel}
-        Dim i As Integer
-        ' una traducció buida conserva el text del dissenyador
-        For i = 0 To aCtrl.Length - 1
-            If String.Compare(oFormLang.getNom(i), "") <> 0 Then aCtrl(i).Text = oFormLang.getNom(i)
-        Next
+        base.getLang.getFormLang(7).Aplica({Me, LBL0700, LBL0701, LBL0702, LBL0703, ButtonAccept, ButtonCancel})
     End Sub
 End Class

@@ -138,12 +138,6 @@ Public Class FRM0800
     End Sub
 
     Private Sub FRM0800_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim oFormLang As FormLang = base.getLang.getFormLang(8)
-        Dim aCtrl() As Control = {Me, LBL0800, LBL0801, LBL0802, LBL0803, LBL0804, LBL0805, LBL0806, LBL0807, LBL0808, LBL0809, CHK_PatternRecog, ButtonAdd, ButtonModify, ButtonDelete, ButtonClose}
-        Dim i As Integer
-        ' una traducció buida conserva el text del dissenyador
-        For i = 0 To aCtrl.Length - 1
-            If String.Compare(oFormLang.getNom(i), "") <> 0 Then aCtrl(i).Text = oFormLang.getNom(i)
-        Next
+        base.getLang.getFormLang(8).Aplica({Me, LBL0800, LBL0801, LBL0802, LBL0803, LBL0804, LBL0805, LBL0806, LBL0807, LBL0808, LBL0809, CHK_PatternRecog, ButtonAdd, ButtonModify, ButtonDelete, ButtonClose})
     End Sub
 End Class

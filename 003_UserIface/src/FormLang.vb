@@ -24,5 +24,15 @@ Public Class FormLang
         End Try
         getNom = res
     End Function
+
+    ''' <summary>
+    ''' Posa els textos d'aquest formulari als controls, en ordre; una traducció buida conserva el
+    ''' text del dissenyador.
+    ''' </summary>
+    Sub Aplica(ByVal aCtrl() As Control)
+        For i As Integer = 0 To aCtrl.Length - 1
+            If String.Compare(getNom(i), "") <> 0 Then aCtrl(i).Text = getNom(i)
+        Next
+    End Sub
     
 End Class
