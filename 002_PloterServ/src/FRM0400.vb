@@ -144,7 +144,7 @@ L0:     Return 15
     ''' </summary>
     Private Sub icon_ADD_down(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles icon_ADD.MouseDown
         Try
-            Me.icon_ADD.Image = New Bitmap(sAppPath & "\ico\Button add dis.png")
+            Me.icon_ADD.Image = getICO("\Button add dis.png")
         Catch ex As Exception
         End Try
     End Sub
@@ -165,14 +165,14 @@ L0:     Return 15
         Catch ex As Exception
         End Try
         Try
-            Me.icon_ADD.Image = New Bitmap(sAppPath & "\ico\Button add.png")
+            Me.icon_ADD.Image = getICO("\Button add.png")
         Catch ex As Exception
         End Try
     End Sub
 
     Private Sub icon_DEL_down(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles icon_DEL.MouseDown
         Try
-            Me.icon_DEL.Image = New Bitmap(sAppPath & "\ico\button minus dis.png")
+            Me.icon_DEL.Image = getICO("\button minus dis.png")
         Catch ex As Exception
         End Try
     End Sub
@@ -194,14 +194,14 @@ L0:     Return 15
         Catch ex As Exception
         End Try
         Try
-            Me.icon_DEL.Image = New Bitmap(sAppPath & "\ico\button minus.png")
+            Me.icon_DEL.Image = getICO("\button minus.png")
         Catch ex As Exception
         End Try
     End Sub
 
     Private Sub icon_MOD_down(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles icon_MOD.MouseDown
         Try
-            Me.icon_MOD.Image = New Bitmap(sAppPath & "\ico\configure-27 dis.png")
+            Me.icon_MOD.Image = getICO("\configure-27 dis.png")
         Catch ex As Exception
         End Try
     End Sub
@@ -226,7 +226,7 @@ L0:     Return 15
                     MsgBox(mMsgs.getText(li_Ret, True), MsgBoxStyle.Information, mMsgs.getText(99, False))
                 End If
             End If
-            Me.icon_MOD.Image = New Bitmap(sAppPath & "\ico\configure-27.png")
+            Me.icon_MOD.Image = getICO("\configure-27.png")
         Catch ex As Exception
         End Try
     End Sub

@@ -19,7 +19,7 @@ Public NotInheritable Class StartScreen
 
         Try
             ' If the image cannot be loaded, the designer image stays.
-            ImageDist.Image = New Bitmap(sAppPath + "\ico\distrib\dist.png ")
+            ImageDist.Image = getICO("\distrib\dist.png ")
         Catch ex As Exception
         End Try
 

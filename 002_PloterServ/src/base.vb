@@ -56,6 +56,14 @@ Public Module Base
     Public Function getProgSettings() As oProgSettings
         Return oSettings
     End Function
+
+    ''' <summary>
+    ''' Icona de la carpeta ico. El nom es dona amb "\" com a Windows; el carregador d'imatges
+    ''' obre el camí tal qual, així que els separadors passen als del sistema i es treu l'espai final.
+    ''' </summary>
+    Public Function getICO(ByVal sName As String) As Bitmap
+        Return New Bitmap((sAppPath & "\ico" & sName.TrimEnd()).Replace("\", IO.Path.DirectorySeparatorChar))
+    End Function
 #End Region
 
 #Region "SERVEIS"

@@ -4,14 +4,15 @@
 Module checkProgramRunning
     Public Function CheckAlreadyRunning() As Boolean
         Dim pActual As Process = Process.GetCurrentProcess()
-        Try
-            For Each p As Process In Process.GetProcessesByName(pActual.ProcessName)
-                If p.Id <> pActual.Id Then
+        Dim sNom As String = oServer.NomPrograma(pActual)
+        For Each p As Process In Process.GetProcesses()
+            Try
+                If p.Id <> pActual.Id AndAlso String.Compare(oServer.NomPrograma(p), sNom, True) = 0 Then
                     Return True
                 End If
-            Next
-        Catch ex As Exception
-        End Try
+            Catch ex As Exception
+            End Try
+        Next
         Return False
     End Function
 End Module

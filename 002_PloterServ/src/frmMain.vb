@@ -12,7 +12,7 @@ Public Class frmMain
 
         Try
             ' If the image is missing or unreadable, the designer logo stays.
-            logo.Image = New Bitmap([Base].sAppPath & "\ico\distrib\name.png")
+            logo.Image = getICO("\distrib\name.png")
         Catch ex As Exception
 
         End Try
@@ -528,7 +528,7 @@ L0:
         ' MouseDown only shows the pressed image; the action runs on MouseUp. Both events fire for
         ' any mouse button, so a right click also starts the server.
         Try
-            icon_PLAY.Image = New Bitmap([Base].sAppPath & "\ico\Button Play_27 disable.png")
+            icon_PLAY.Image = getICO("\Button Play_27 disable.png")
         Catch ex As Exception
 
         End Try
@@ -543,7 +543,7 @@ L0:
             If StartServer() <> 0 Then
                 Mostrar("Cannot start server.")
             End If
-            icon_PLAY.Image = New Bitmap([Base].sAppPath & "\ico\Button Play_27.png")
+            icon_PLAY.Image = getICO("\Button Play_27.png")
         Catch ex As Exception
 
         End Try
@@ -552,7 +552,7 @@ L0:
 
     Private Sub icon_PAUSE_down(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles icon_PAUSE.MouseDown
         Try
-            icon_PAUSE.Image = New Bitmap([Base].sAppPath & "\ico\Button Pause_27 disable.png")
+            icon_PAUSE.Image = getICO("\Button Pause_27 disable.png")
         Catch ex As Exception
 
         End Try
@@ -565,7 +565,7 @@ L0:
             If StopServer() <> 0 Then
                 MsgBox(mMsgs.getText(99, False), MsgBoxStyle.Information)
             End If
-            icon_PAUSE.Image = New Bitmap([Base].sAppPath & "\ico\Button Pause_27.png")
+            icon_PAUSE.Image = getICO("\Button Pause_27.png")
         Catch ex As Exception
 
         End Try
@@ -595,7 +595,7 @@ L0:
 
     Private Sub icon_USERS_down(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles icon_USERS.MouseDown
         Try
-            icon_USERS.Image = New Bitmap([Base].sAppPath & "\ico\User-32 dis.png")
+            icon_USERS.Image = getICO("\User-32 dis.png")
         Catch ex As Exception
 
         End Try
@@ -609,7 +609,7 @@ L0:
             ofrmUsers.init()
             ofrmUsers.ShowDialog()
             ' The image is restored only after the modal dialog closes.
-            icon_USERS.Image = New Bitmap([Base].sAppPath & "\ico\User-32.png")
+            icon_USERS.Image = getICO("\User-32.png")
         Catch ex As Exception
 
         End Try
@@ -617,14 +617,14 @@ L0:
     End Sub
 
     Private Sub icon_LANG_down(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles icon_LANG.MouseDown
-        icon_LANG.Image = New Bitmap([Base].sAppPath & "\ico\lang 32 dis.png")
+        icon_LANG.Image = getICO("\lang 32 dis.png")
     End Sub
 
     Private Sub icon_LANG_up(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles icon_LANG.MouseUp
         Try
             Dim ofrmLang As New frm0300
             ofrmLang.ShowDialog()
-            icon_LANG.Image = New Bitmap([Base].sAppPath & "\ico\lang 32.png")
+            icon_LANG.Image = getICO("\lang 32.png")
         Catch ex As Exception
 
         End Try
@@ -633,7 +633,7 @@ L0:
 
     Private Sub icon_CONF_down(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles icon_CONF.MouseDown
         Try
-            icon_CONF.Image = New Bitmap([Base].sAppPath & "\ico\configure-27 dis.png")
+            icon_CONF.Image = getICO("\configure-27 dis.png")
         Catch ex As Exception
 
         End Try
@@ -646,7 +646,7 @@ L0:
                 MsgBox(mMsgs.getText(99, False), MsgBoxStyle.Information)
             End If
 
-            icon_CONF.Image = New Bitmap([Base].sAppPath & "\ico\configure-27.png")
+            icon_CONF.Image = getICO("\configure-27.png")
         Catch ex As Exception
 
         End Try
@@ -655,7 +655,7 @@ L0:
 
     Private Sub icon_MAN_down(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles icon_MAN.MouseDown
         Try
-            icon_MAN.Image = New Bitmap([Base].sAppPath & "\ico\firmUpdate dis.png")
+            icon_MAN.Image = getICO("\firmUpdate dis.png")
         Catch ex As Exception
 
         End Try
@@ -668,7 +668,7 @@ L0:
         End If
 
         Try
-            icon_MAN.Image = New Bitmap([Base].sAppPath & "\ico\firmUpdate.png")
+            icon_MAN.Image = getICO("\firmUpdate.png")
         Catch ex As Exception
 
         End Try

@@ -175,7 +175,7 @@ Public Class oServer
     ''' Nom del programa d'un procés. Sota Mono un .exe manejat es diu "mono-sgen": el programa és el
     ''' primer .exe de la seva línia d'ordres.
     ''' </summary>
-    Private Shared Function NomPrograma(ByVal p As Process) As String
+    Friend Shared Function NomPrograma(ByVal p As Process) As String
         Dim sCmd As String = "/proc/" & p.Id & "/cmdline"
         If p.ProcessName.StartsWith("mono") AndAlso IO.File.Exists(sCmd) Then
             For Each s As String In IO.File.ReadAllText(sCmd).Split(ChrW(0))

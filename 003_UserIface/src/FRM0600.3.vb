@@ -261,6 +261,7 @@ Partial Public Class FRM0600
             If ok Then
                 lFiles.Add(oInfo)
                 Dim frm As New FRM1200
+                actFormShow = frm
                 estat = trans.getLastPartialInfo(iTablePos).getServerState
                 frm.Init(lFiles)
                 frm.GB_information.Visible = True

@@ -1,7 +1,7 @@
 ' Stand-in for the Excel COM interop (Microsoft.Office.Interop.Excel): only the members the code
 ' calls. The workbook is kept in memory and written as SpreadsheetML (XML) when it is saved or
 ' closed with saving; while the application is Visible it is rewritten after each change to
-' <temp>/ExcelStandIn/Book<n>.xml so what the user would see can be read back.
+' <temp>/ExcelStandIn/<process id>/Book<n>.xml so what the user would see can be read back.
 
 Namespace Microsoft.Office.Interop.Excel
 
@@ -133,7 +133,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' <summary>Rewrites the view file while the application is visible.</summary>
         Friend Sub Canvi()
             If books.app.Visible And books.lst.Contains(Me) Then
-                Escriu(Path.Combine(Path.GetTempPath(), "ExcelStandIn", sNom & ".xml"))
+                Escriu(Path.Combine(Path.GetTempPath(), "ExcelStandIn", CStr(Process.GetCurrentProcess().Id), sNom & ".xml"))
             End If
         End Sub
 

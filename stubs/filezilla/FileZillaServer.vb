@@ -3,11 +3,12 @@
 '   FileZillaServer/Settings/Item[@name='Serverports']           FTP port (default 21; env FZ_STANDIN_PORT wins)
 '   FileZillaServer/Users/User[@Name]/Option[@Name='Pass']       MD5 of the password, hex (as FZCom.Encrypt writes it)
 '   .../Option[@Name='Enabled']                                   0 refuses the login
-'   .../Permissions/Permission[@Dir]/Option[@Name=FileRead|FileWrite|FileDelete|FileAppend|DirCreate|DirList|DirSubdirs|IsHome]
+'   .../Permissions/Permission[@Dir]/Option[@Name=FileWrite|DirSubdirs|IsHome]
 '   "FileZilla Server.exe" /reload-config   re-reads the XML, reports the users, exit 0 (1 when it cannot be read)
 '   "FileZilla Server.exe" [/start]         FTP server on 127.0.0.1: the IsHome folder is "/", a folder is usable when
 '                                           a Permission names it (or an ancestor with DirSubdirs=1). Users are re-read
-'                                           at every login. Messages go to stdout and "FileZilla Server.log".
+'                                           at every login. Messages go to stdout and "FileZilla Server.log". Only the
+'                                           commands of an upload (FtpWebRequest UploadFile) are answered.
 
 Module FZServer
 
@@ -193,15 +194,6 @@ Public Class Sessio
             Case "QUIT"
                 Respon("221 Goodbye")
                 Return False
-            Case "NOOP"
-                Respon("200 OK")
-                Return True
-            Case "SYST"
-                Respon("215 UNIX emulated by FileZilla")
-                Return True
-            Case "FEAT"
-                Respon("211-Features:") : Respon(" SIZE") : Respon(" EPSV") : Respon(" UTF8") : Respon("211 End")
-                Return True
             Case "OPTS"
                 Respon("200 OK")
                 Return True
@@ -211,74 +203,24 @@ Public Class Sessio
             Return True
         End If
         Select Case sCmd
-            Case "PWD", "XPWD"
+            Case "PWD"
                 Respon("257 """ & sCwd & """ is current directory.")
-            Case "CWD", "XCWD", "CDUP"
-                Dim sNou As String = Virtual(If(sCmd = "CDUP", "..", sArg))
-                If Directory.Exists(Fisic(sNou)) AndAlso Permis(Fisic(sNou)) IsNot Nothing Then
-                    sCwd = sNou
-                    Respon("250 CWD successful. """ & sCwd & """ is current directory.")
-                Else
-                    Respon("550 CWD failed. """ & sNou & """: directory not found.")
-                End If
-            Case "TYPE", "MODE", "STRU"
+            Case "TYPE"
                 Respon("200 " & sCmd & " set to " & sArg)
-            Case "PASV", "EPSV"
+            Case "PASV"
                 If oPasv IsNot Nothing Then oPasv.Stop()
                 oPasv = New TcpListener(IPAddress.Loopback, 0)
                 oPasv.Start()
                 Dim p As Integer = CType(oPasv.LocalEndpoint, IPEndPoint).Port
-                If sCmd = "PASV" Then
-                    Respon("227 Entering Passive Mode (127,0,0,1," & (p \ 256) & "," & (p Mod 256) & ")")
-                Else
-                    Respon("229 Entering Extended Passive Mode (|||" & p & "|)")
-                End If
-            Case "SIZE"
-                Dim f As String = Fisic(Virtual(sArg))
-                If File.Exists(f) AndAlso Permis(Path.GetDirectoryName(f)) IsNot Nothing Then
-                    Respon("213 " & New FileInfo(f).Length)
-                Else
-                    Respon("550 File not found")
-                End If
-            Case "LIST", "NLST"
-                Dim sV As String = If(sArg = "" Or sArg.StartsWith("-"), sCwd, Virtual(sArg))
-                Dim p As FZServer.Permis = Permis(Fisic(sV))
-                If p Is Nothing OrElse Not p.Te("DirList") OrElse Not Directory.Exists(Fisic(sV)) Then
-                    Respon("550 Permission denied")
-                Else
-                    Dim l As New List(Of String)
-                    For Each e As String In Directory.GetFileSystemEntries(Fisic(sV))
-                        Dim sNom As String = Path.GetFileName(e)
-                        If sCmd = "NLST" Then
-                            l.Add(sNom)
-                        ElseIf Directory.Exists(e) Then
-                            l.Add("drwxr-xr-x 1 ftp ftp              0 " & Directory.GetLastWriteTime(e).ToString("MMM dd HH:mm", Globalization.CultureInfo.InvariantCulture) & " " & sNom)
-                        Else
-                            l.Add("-rw-r--r-- 1 ftp ftp " & New FileInfo(e).Length.ToString().PadLeft(14) & " " & File.GetLastWriteTime(e).ToString("MMM dd HH:mm", Globalization.CultureInfo.InvariantCulture) & " " & sNom)
-                        End If
-                    Next
-                    Dades(Sub(ns As Stream)
-                              Dim b() As Byte = Text.Encoding.UTF8.GetBytes(String.Join(vbCrLf, l) & If(l.Count > 0, vbCrLf, ""))
-                              ns.Write(b, 0, b.Length)
-                          End Sub)
-                End If
-            Case "STOR", "APPE", "RETR"
+                Respon("227 Entering Passive Mode (127,0,0,1," & (p \ 256) & "," & (p Mod 256) & ")")
+            Case "STOR"
                 Dim f As String = Fisic(Virtual(sArg))
                 Dim p As FZServer.Permis = Permis(Path.GetDirectoryName(f))
-                Dim sDret As String = If(sCmd = "RETR", "FileRead", If(sCmd = "APPE", "FileAppend", "FileWrite"))
-                If p Is Nothing OrElse Not p.Te(sDret) OrElse Not Directory.Exists(Path.GetDirectoryName(f)) Then
+                If p Is Nothing OrElse Not p.Te("FileWrite") OrElse Not Directory.Exists(Path.GetDirectoryName(f)) Then
                     Respon("550 Permission denied")
-                ElseIf sCmd = "RETR" And Not File.Exists(f) Then
-                    Respon("550 File not found")
-                ElseIf sCmd = "RETR" Then
-                    Dades(Sub(ns As Stream)
-                              Using fs As FileStream = File.OpenRead(f)
-                                  fs.CopyTo(ns)
-                              End Using
-                          End Sub)
                 Else
                     Dades(Sub(ns As Stream)
-                              Using fs As New FileStream(f, If(sCmd = "APPE", FileMode.Append, FileMode.Create))
+                              Using fs As New FileStream(f, FileMode.Create)
                                   ns.CopyTo(fs)
                               End Using
                           End Sub)
@@ -352,10 +294,10 @@ Public Class Sessio
         Return Nothing
     End Function
 
-    ''' <summary>Runs a transfer over the passive connection the client opened.</summary>
+    ''' <summary>Runs an upload over the passive connection the client opened.</summary>
     Private Sub Dades(ByVal fer As Action(Of Stream))
         If oPasv Is Nothing Then
-            Respon("425 Use PASV or EPSV first.")
+            Respon("425 Use PASV first.")
             Return
         End If
         Try

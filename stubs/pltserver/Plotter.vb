@@ -1,6 +1,6 @@
 ' Stand-in for the per-plotter server pltserver.exe: the simulated plotter and its queue (no device).
 ' Rows keep the 372-byte oInfoUp record the client sent (003 oInfoUp.vb) and are listed as 152-byte oInfoDown rows;
-' the state block is the 92-byte oStatus layout (protocol.md §4). Row states: 1 waiting raster, 2 waiting print,
+' the state block is the 92-byte oStatus layout (003 oStatus.vb). Row states: 1 waiting raster, 2 waiting print,
 ' 3 printing, 0 printed, -3 raster error (file not found), -21 too wide, -4 deleted, -5 cancelled (partial).
 ' Callers hold SyncLock Plotter.oLock.
 Module Plotter
@@ -234,14 +234,17 @@ Module Plotter
         f.DimX = CInt(w * esc * Math.Max(1, f.Camp(12) - f.Camp(8)) / 100) : f.DimY = CInt(h * esc)
     End Sub
 
-    ' Ends the row with a final state and writes its line into the day history (14 fields).
+    ' Ends the row with a final state and writes its line into the day history, in the 14 fields that PloterServ's
+    ' export names (xlsExport.vb): start date, end date, file, user, job, copies, width, height, size, speed,
+    ' line width, scale, state, result (copies printed).
     Sub Acaba(ByVal f As Fila, ByVal iEstat As Integer)
         f.Estat = iEstat
         Try
             Dim ara As DateTime = DateTime.Now
             IO.Directory.CreateDirectory(Fitxer("TMP"))
-            Dim camps() As Object = {ara.ToString("yyyyMMdd"), ara.ToString("HH:mm:ss"), f.Job, f.Nom.Replace(";", ","), f.Text(308, 32).Replace(";", ","),
-                f.Tipus, f.Copies, f.Camp(4), iEstat, f.DimX, f.DimY, f.Mida, f.Camp(32), If(f.Inici = Nothing, 0, CInt((ara - f.Inici).TotalSeconds))}
+            Dim camps() As Object = {If(f.Inici = Nothing, ara, f.Inici).ToString("yyyy-MM-dd HH:mm:ss"), ara.ToString("yyyy-MM-dd HH:mm:ss"),
+                f.Nom.Replace(";", ","), f.Text(308, 32).Replace(";", ","), f.Job, f.Copies, f.DimX, f.DimY, f.Mida, f.Camp(32), f.Camp(28),
+                f.Camp(24), iEstat, f.Copia}
             IO.File.AppendAllText(Fitxer("TMP\" & ara.ToString("yyyyMMdd") & ".txt"), String.Join(";", camps) & vbCrLf)
         Catch ex As Exception
             AnotaError(30, 3, 2, 1, ex.Message)

@@ -3,9 +3,10 @@
 '
 ' Long-running:  pltserver.exe "<serverFolder>" <multi>
 '   Reads <serverFolder>\CONF\pars.xml (RENNEREN/CONFIG/PORT, KEY, WIDTH) and listens on 127.0.0.1:PORT, one command
-'   per connection, the framed KEY first. Words of protocol.md §3 plus the control words DUMP, ERRORLIST, RELOAD, STOP
-'   and INCIDENT (framed "slot:prio[,slot:prio...][/substat]"; "" clears) that raises incidents on purpose.
-'   Environment: PLTSERVER_INCIDENT (same text, raised at start), PLTSERVER_SECS (print seconds per copy).
+'   per connection, the framed KEY first. The words that 003 trans.vb sends, plus the control words DUMP, ERRORLIST,
+'   RELOAD and STOP of 002 oServer.vb.
+'   Environment: PLTSERVER_INCIDENT ("slot:prio[,slot:prio...][/substat]", raised at start), PLTSERVER_SECS (print
+'   seconds per copy).
 '   End codes (002 mMsgs.vb): 149 stopped, 151 no folder, 153 pars unreadable, 154 bind, 155 listen.
 ' One-shot:  pltserver.exe VERB "arg"... (002 fwMan.vb); the exit code is the result (Verbs.vb).
 ' Files kept in the server folder: TMP\<id> uploaded jobs, TMP\yyyyMMdd.txt history, lastid.txt, eeprom.bin,

@@ -1,4 +1,5 @@
-' Stand-in for the per-plotter server pltserver.exe: the TCP side (shared/design/protocol.md; no device).
+' Stand-in for the per-plotter server pltserver.exe: the TCP side that 003 trans.vb and 002 oServer.vb
+' talk to (no device).
 ' Framing: 1 length byte + ASCII. One command per connection: KEY, word, the word's fields; every reply is built
 ' whole and written with ONE Send (003 trans.RcvMsg reads the body with a single Receive).
 
@@ -266,11 +267,6 @@ Module Servidor
                 Return Trama(If(LlegirPars(False) = 0, "00", "30"))
             Case "STOP"
                 Return Trama("00")
-            Case "INCIDENT"
-                Dim sInci As String = LlegirMsg(s)
-                SyncLock oLock
-                    Return Trama(PosaIncidencia(sInci))
-                End SyncLock
         End Select
         Return Trama("00")
     End Function

@@ -150,6 +150,48 @@ Public Class PloterServJobs
     End Sub
 
     <Fact>
+    Public Sub StartUpLogsTheMissingUsbDriver()
+        Assert.Contains("USB driver not installed", EntornPS.Log)
+        Dim sKey As String = "SYSTEM\CurrentControlSet\Control\DeviceClasses\{42CA71EC-CE1C-44c2-82DE-87D8D8FF6C1E}"
+        Registry.LocalMachine.CreateSubKey(sKey).Close()
+        Try
+            e.Main.LST0100.Items.Clear()
+            Base.Init()
+            Assert.DoesNotContain("USB driver not installed", EntornPS.Log)
+        Finally
+            Registry.LocalMachine.DeleteSubKeyTree(sKey)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SecondPloterServClosesAtStart()
+        Dim sHome As String = Path.Combine(e.sData, "home")
+        Dim lp As New List(Of Process)
+        Dim Inicia As Func(Of Process) = Function()
+                                              Dim ps As New ProcessStartInfo("mono", """" & Path.Combine(Base.sAppPath, "PloterServ.exe") & """") With {.UseShellExecute = False}
+                                              ps.EnvironmentVariables("HOME") = sHome
+                                              ps.EnvironmentVariables.Remove("XDG_DATA_HOME")
+                                              lp.Add(Process.Start(ps))
+                                              Return lp.Last
+                                          End Function
+        Try
+            Dim p1 As Process = Inicia()
+            ' the first is past its own check once it has made its SW folder
+            For i As Integer = 1 To 150
+                If Directory.Exists(sHome) AndAlso Directory.GetDirectories(sHome, "SW", SearchOption.AllDirectories).Any Then Exit For
+                Threading.Thread.Sleep(200)
+            Next
+            Dim p2 As Process = Inicia()
+            Assert.True(p2.WaitForExit(30000))
+            Assert.False(p1.HasExited)
+        Finally
+            For Each p As Process In lp
+                If Not p.HasExited Then p.Kill()
+            Next
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub FileZillaUsersAddModifyDeleteApply()
         Dim f As New FRM0500
         f.init()
@@ -215,6 +257,26 @@ Public Class PloterServJobs
     End Sub
 
     <Fact>
+    Public Sub LanguageIconOpensTheLanguageForm()
+        Dim bVist As Boolean = False
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f As frm0300 In Application.OpenForms.OfType(Of frm0300).ToList
+                                   bVist = True
+                                   f.Close()
+                               Next
+                           End Sub
+        t.Start()
+        ' a press and a release on the icon, as the mouse gives them
+        Dim m As New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)
+        Dim fl As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        GetType(PictureBox).GetMethod("OnMouseDown", fl).Invoke(e.Main.icon_LANG, {m})
+        GetType(PictureBox).GetMethod("OnMouseUp", fl).Invoke(e.Main.icon_LANG, {m})
+        t.Stop()
+        Assert.True(bVist)
+    End Sub
+
+    <Fact>
     Public Sub TestModeNeedsTheTestPassword()
         Using d As New Dialogs("OK")
             Dim f As New SetModeTest
@@ -230,17 +292,17 @@ Public Class PloterServJobs
 
     <Fact>
     Public Sub ExportHistoryWritesWorkbookWithValidLines()
-        File.WriteAllText(e.SW("PLOTERS/UWP-DEFAULT/TMP/20261215.txt"),
-                          "10:00;10:05;plano1.plt;user;101;1;900;1200;55;100;2;100;0;OK" & vbLf & "bad;line" & vbLf)
-        Dim sDir As String = Path.Combine(Path.GetTempPath(), "ExcelStandIn")
-        Dim tStart As DateTime = DateTime.Now.AddSeconds(-1)
+        File.WriteAllText(e.SW("PLOTERS/UWP-DEFAULT/TMP/20261215.txt"), "bad;line" & vbLf &
+                          "2026-12-15 10:00:00;2026-12-15 10:05:00;plano1.plt;operator;101;1;900;1200;55;100;2;100;0;1" & vbLf)
+        Dim sDir As String = Path.Combine(Path.GetTempPath(), "ExcelStandIn", CStr(Process.GetCurrentProcess().Id))
+        Directory.CreateDirectory(sDir)
+        Dim lAbans() As String = Directory.GetFiles(sDir)
         xlsExport.openExcelReport("UWP-DEFAULT", 15, 12, 2026)
-        Dim sBook As String = Directory.GetFiles(sDir, "Book*.xml").Where(Function(s) File.GetLastWriteTime(s) >= tStart) _
-                              .OrderBy(Function(s) File.GetLastWriteTime(s)).Last
-        Dim sXml As String = File.ReadAllText(sBook)
-        Assert.Contains("Start date", sXml)
-        Assert.Contains("plano1.plt", sXml)
-        Assert.DoesNotContain("bad", sXml)
+        Dim ss As XNamespace = "urn:schemas-microsoft-com:office:spreadsheet"
+        Dim rows = XDocument.Load(Directory.GetFiles(sDir).Except(lAbans).Single).Descendants(ss + "Row").ToArray
+        Assert.Equal(2, rows.Length)
+        Assert.Equal({"File", "User"}, rows(0).Elements.Skip(2).Take(2).Select(Function(c) c.Value))
+        Assert.Equal({"plano1.plt", "operator"}, rows(1).Elements.Skip(2).Take(2).Select(Function(c) c.Value))
     End Sub
 
     <Fact>

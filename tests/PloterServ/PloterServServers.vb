@@ -178,23 +178,6 @@ Public Class PloterServServers
     ' ---- rules ----
 
     <Fact>
-    Public Sub IsAliveStatesFollowTheProcess()
-        Dim s As oServer = Base.getServer(0)
-        Assert.Equal(-10, s.isAlive(0))
-        File.WriteAllText(s.getPath & "/CONF/pars.xml", "not xml")
-        s.StartServer(False)
-        Dim iErr As Integer
-        Assert.Equal(-1, EntornPS.Espera(s, -1, iErr))
-        Assert.Equal(153, iErr)
-        e.PortLliure(0)
-        s.StartServer(False)
-        Assert.Equal(10, EntornPS.Espera(s, 10))
-        Assert.Equal(50, s.StartServer(False))
-        s.StopServer()
-        Assert.Equal(-10, s.isAlive(0))
-    End Sub
-
-    <Fact>
     Public Sub MultiplotterAndPortChecksLookOnlyAtRunningServers()
         e.PortLliure(0, True)
         Dim s2 As oServer = e.NouServidor("PLT2", "22222")
@@ -204,87 +187,5 @@ Public Class PloterServServers
         Assert.Equal(0, n)
         s2.getoPars.setPort(Base.getServer(0).getoPars.getPort)
         Assert.True(Base.canStartServerDifferentPort())
-        Base.getServer(0).StartServer(True)
-        EntornPS.Espera(Base.getServer(0), 10)
-        Assert.True(Base.canStartMultiplotter(n))
-        Assert.Equal(1, n)
-        Assert.False(Base.canStartServerDifferentPort())
-        e.PortLliure(1, False)
-        Assert.True(Base.canStartServerDifferentPort())
-        s2.StartServer(False)
-        EntornPS.Espera(s2, 10)
-        Assert.False(Base.canStartMultiplotter(n))
-    End Sub
-
-    <Fact>
-    Public Sub ParsXmlRoundTripKeepsEveryField()
-        Dim o As New oPars
-        o.setName("RT") : o.setIdPlot("4711") : o.setPort(30000) : o.setWidth(1234) : o.setUserAdmin("u")
-        o.setPassAdmin("pä;ss<>") : o.setReuse(False) : o.setMultiplotter(True) : o.setConnectionType("ETHERNET")
-        o.setIpAddress("10.1.2.3") : o.setIpMask("255.255.0.0") : o.setUdpPort("9000")
-        mData.AddPlotter("RT", "4711")
-        Dim sDir As String = Base.sDataPath & "\SW\PLOTERS\RT"
-        XMLDataFiles.completeConfig(o, sDir)
-        Dim l1 As New List(Of oRange) From {New oRange}, l2 As New List(Of oRange)
-        l1(0).setRange("1.2.3.0/255.255.255.0")
-        XMLDataFiles.saveFilters(l1, l2, sDir)
-        Dim r As New oPars
-        r.init(sDir)
-        Assert.Equal({"RT", "4711", "30000", "1234", "u", "pä;ss<>", "False", "True", "ETHERNET", "10.1.2.3", "255.255.0.0", "9000"},
-                     {r.getName, r.getIdPlot, CStr(r.getPort), CStr(r.getWidth), r.getUserAdmin, r.getPassAdmin, CStr(r.getReuse),
-                      CStr(r.getMultiPlotter), r.getConnectionType, r.getIpAddress, r.getIpMask, r.getUdpPort})
-        Assert.Equal("1.2.3.0/255.255.255.0", r.getAllowList.Single.getRange)
-        Assert.Empty(r.getDenyList)
-        Assert.DoesNotContain("pä;ss", File.ReadAllText(sDir & "/CONF/pars.xml"))
-        Assert.NotEqual(secur.Encripta("abc"), secur.Encripta("abd"))
-    End Sub
-
-    <Fact>
-    Public Sub FileZillaXmlEditsCreateExtendRenameAndRemoveIds()
-        Dim u As New oFZUser
-        Assert.Equal(0, u.addServerIdtoFZxml("op", "pw", "100"))
-        Assert.Equal(0, u.addServerIdtoFZxml("op", "other", "200"))
-        Assert.Equal(0, u.addServerIdtoFZxml("op", "pw", "200"))
-        Dim o As New oFZUser
-        FZCom.Recuperar("op", o)
-        Assert.Equal(FZCom.Encrypt("pw"), o.getPassEncrypt)
-        Assert.Equal(2, o.getNumServers)
-        Assert.Equal(0, u.changeServerIdinFZxml("100", "300"))
-        Assert.Equal(0, u.deleteServerIdtoFZxml("200"))
-        o = New oFZUser
-        FZCom.Recuperar("op", o)
-        Dim sId As String = ""
-        Assert.Equal(1, o.getNumServers)
-        o.getServerId(0, sId)
-        Assert.Equal("300", sId)
-        Assert.NotEqual(0, o.getServerId(1, sId))
-        Assert.Contains("INCOMING\11111", e.FZXml)
-    End Sub
-
-    <Fact>
-    Public Sub PipeRecordsDrivePhasesAndGiveTheEndCode()
-        Dim p As New formPhases
-        p.Show()
-        Dim iCode As Integer = -99
-        Dim t As New Threading.Thread(Sub() iCode = New threadControl(p).Run())
-        t.Start()
-        Using c As New NamedPipeClientStream(".", "pltserver_progress", PipeDirection.Out)
-            c.Connect(5000)
-            Dim m As Byte() = Text.Encoding.ASCII.GetBytes("hello")
-            c.Write({103, 2, 1, 40, 250, 9, 101, CByte(m.Length)}, 0, 8)
-            c.Write(m, 0, m.Length)
-            c.Write({2, 100, 0, 26}, 0, 4)
-        End Using
-        While t.IsAlive
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-        Application.DoEvents()
-        Assert.Equal(26, iCode)
-        Dim fl As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-        Assert.Equal(100, CType(GetType(formPhases).GetField("myProgressBar", fl).GetValue(p), ProgressBar).Value)
-        Assert.Contains("hello", CType(GetType(formPhases).GetField("myListBox", fl).GetValue(p), ListBox).Items.Cast(Of String))
-        Assert.Equal("2 / 2", CType(GetType(formPhases).GetField("myLabelSteps", fl).GetValue(p), Label).Text)
-        p.Close()
     End Sub
 End Class

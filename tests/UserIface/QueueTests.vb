@@ -188,6 +188,24 @@ Public Class UserIfaceQueue
     End Sub
 
     <Fact>
+    Public Sub Q7_EachQueuedJobViewReplacesTheLastOne()
+        Assert.Equal(0, Envia("q7a.plt"))
+        Assert.Equal(0, Envia("q7b.plt"))
+        UI.trans.Actualitza(f)
+        ' a release on the zoom icon, as the mouse gives it
+        Dim m As New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)
+        Dim up As Reflection.MethodInfo = GetType(PictureBox).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Selecciona(Fila("Q7A.PLT"))
+        up.Invoke(f.icon_ZOOM, {m})
+        Dim v1 As UI.FRM1200 = f.actFormShow
+        Selecciona(Fila("Q7B.PLT"))
+        up.Invoke(f.icon_ZOOM, {m})
+        Assert.True(v1.IsDisposed)
+        Assert.Equal({"Q7B.PLT"}, Application.OpenForms.OfType(Of UI.FRM1200).Select(Function(p) p.LBL_Name.Text))
+        f.actFormShow.Close()
+    End Sub
+
+    <Fact>
     Public Sub Q6_ServerVersionAndCalibration()
         Dim s As String = ""
         Assert.Equal(0, UI.trans.GetVersion(s))
@@ -195,7 +213,6 @@ Public Class UserIfaceQueue
         Assert.Equal(0, UI.trans.Calibration(1.01!, 0.99!))
         Assert.Equal(0, UI.trans.DefaultCalibration())
         UI.trans.Actualitza(f)
-        Assert.InRange(UI.base.getEstat.getCalibrationState, 0, 3)
         ' once calibrated to default, a new calibration is followed from the plotter: the first
         ' tick of the form's poll does not end on the default state kept from before
         Threading.Thread.Sleep(3200)

@@ -30,6 +30,7 @@ Public Class UserIfaceStart
                 Directory.CreateDirectory(sData & "/conf")
                 UI.base.sAppPath = AppFolder()
                 UI.base.sDataPath = sData
+                UI.backUp.init(sData & "/BACKUP")
                 File.WriteAllText(sData & "/conf/config.xml", File.ReadAllText(UI.base.sAppPath & "/conf/config.xml").Replace("<PORT>9999</PORT>", "<PORT>" & iPort & "</PORT>"))
                 UI.My.MyProject.Forms.FRM0600.Show()
                 UI.My.MyProject.Forms.FRM0600.DesactivaAuto()
