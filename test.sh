@@ -10,6 +10,13 @@ set -- mono "$runner" tests/bin/Debug/net48/Tests.dll -parallel none -noshadow
 [ -n "${DISPLAY:-}" ] || set -- xvfb-run -a -s "-screen 0 1280x1024x24" "$@"
 "$@" > tests/result.log 2>&1
 rc=$?
+# now and then the new Xvfb refuses the test process (seen twice in some 25 runs): run once more then
+if grep -q "Could not open display" tests/result.log; then
+  rm -rf "$MONO_REGISTRY_PATH"
+  MONO_REGISTRY_PATH=$(mktemp -d)
+  "$@" > tests/result.log 2>&1
+  rc=$?
+fi
 cat tests/result.log
 rm -rf "$MONO_REGISTRY_PATH"
 summary=$(grep "Total:" tests/result.log | tail -1)
