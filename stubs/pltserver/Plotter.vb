@@ -91,8 +91,8 @@ Module Plotter
         Return miss.Any(Function(m) m <> 0)
     End Function
 
-    ' "slot:prio[,slot:prio...][/substat]"; empty or Nothing clears. Returns "00" or "10".
-    Function PosaIncidencia(ByVal s As String) As String
+    ' "slot:prio[,slot:prio...][/substat]"; empty or Nothing clears; a text that does not read leaves the incidents as they are.
+    Sub PosaIncidencia(ByVal s As String)
         Dim nou(31) As Byte, sub_ As Byte = 0
         s = If(s, "").Trim
         Try
@@ -102,11 +102,10 @@ Module Plotter
                 nou(CInt(a(0))) = CByte(CInt(a(1)) And 3)
             Next
         Catch ex As Exception
-            Return "10"
+            Return
         End Try
         miss = nou : iSubEstat = sub_
-        Return "00"
-    End Function
+    End Sub
 
     ' ALTA / NEW_PRERASTER / NEW_RASTER: a print row, placed by priority among the waiting rows.
     Function Alta(ByVal rec() As Byte, ByVal bRaster As Boolean) As String
