@@ -45,7 +45,7 @@ Module AuxFunctionsInstall
     ''' means success, or -1 when the process could not be started or waited on.
     ''' </summary>
     Public Function ExecProgram(ByVal sInstaller As String, ByVal sArguments As String) As Double
-        Dim procInstall As Process
+        Dim procInstall As Process = Nothing
         Dim iExitCode As Double = 0
 
         Dim psiSetup As ProcessStartInfo = New ProcessStartInfo
@@ -76,6 +76,8 @@ Module AuxFunctionsInstall
 
         Catch ex As Exception
             iExitCode = -1
+        Finally
+            If procInstall IsNot Nothing Then procInstall.Dispose()
         End Try
 
 
@@ -305,7 +307,7 @@ Module AuxFunctionsInstall
                     End If
 
                     iExitCode = ExecProgram(sExecName, sArguments)
-                    If iExitCode = 0 Then
+                    If iExitCode = 0 Or iExitCode = 3010 Then
                         Return True
                     Else
                         MsgBox(iExitCode & ":  Error installing UserIface")
@@ -333,7 +335,7 @@ Module AuxFunctionsInstall
                         End If
 
                         iExitCode = ExecProgram(sExecName, sArguments)
-                        If iExitCode = 0 Then
+                        If iExitCode = 0 Or iExitCode = 3010 Then
                             Return True
                         Else
                             MsgBox(iExitCode & ":  Error installing UserIface")
@@ -377,7 +379,7 @@ Module AuxFunctionsInstall
                     End If
 
                     iExitCode = ExecProgram(sExecName, sArguments)
-                    If iExitCode = 0 Then
+                    If iExitCode = 0 Or iExitCode = 3010 Then
                         Return True
                     Else
                         Return False
@@ -404,7 +406,7 @@ Module AuxFunctionsInstall
                         End If
 
                         iExitCode = ExecProgram(sExecName, sArguments)
-                        If iExitCode = 0 Then
+                        If iExitCode = 0 Or iExitCode = 3010 Then
                             Return True
                         Else
                             Return False
