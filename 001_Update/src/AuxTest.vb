@@ -9,7 +9,7 @@ Module AuxTest
     ''' version. Any error returns False and leaves sMaxVer unchanged.
     ''' </summary>
     Public Function FrameworkInstalled(ByRef sMaxVer As String) As Boolean
-        Dim regaux As Microsoft.Win32.RegistryKey
+        Dim regaux As Microsoft.Win32.RegistryKey = Nothing
         Dim keylist As String()
         Dim i As Integer
 
@@ -26,6 +26,8 @@ Module AuxTest
             Return False
         Catch ex As Exception
             Return False
+        Finally
+            If regaux IsNot Nothing Then regaux.Close()
         End Try
     End Function
 
@@ -85,7 +87,7 @@ Module AuxTest
 
             ' A path shorter than 10 characters also counts as unusable before the Program Files
             ' fallback.
-            If (sFilezillaPath.Length < 10) Or (String.Compare(sFilezillaPath, "") = 0) Or Not Directory.Exists(sFilezillaPath) Then
+            If (Len(sFilezillaPath) < 10) Or (String.Compare(sFilezillaPath, "") = 0) Or Not Directory.Exists(sFilezillaPath) Then
                 GetFilezillaPath_Way4(sFilezillaPath, err)
             End If
         Catch ex As Exception
@@ -98,7 +100,7 @@ Module AuxTest
             If Not Directory.Exists(sFilezillaPath) Then
                 GetFilezillaPath_Way3(sFilezillaPath, err)
             End If
-            If (sFilezillaPath.Length < 10) Or (String.Compare(sFilezillaPath, "") = 0) Or Not Directory.Exists(sFilezillaPath) Then
+            If (Len(sFilezillaPath) < 10) Or (String.Compare(sFilezillaPath, "") = 0) Or Not Directory.Exists(sFilezillaPath) Then
                 GetFilezillaPath_Way4(sFilezillaPath, err)
             End If
         End Try
