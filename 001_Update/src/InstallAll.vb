@@ -22,7 +22,8 @@ Public Class InstallAll
         ' the installers run.
         Me.Show()
         FZ = checkFZ
-        If (RunProcess()) Then
+        init = RunProcess()
+        If (init) Then
             Lbl_errors.Text = "No errors"
             ' The steps set the bar to 2, 17, 33, 50, 67 and 80, roughly (step-1)*100/6; step 4
             ' gives 3*100/6 = 50. The final 100 is set only when every step succeeded.
@@ -252,7 +253,9 @@ Public Class InstallAll
 
             param &= "/norestart" ' do not restart after the install
 
-            If (AuxFunctionsInstall.ExecProgram("msiexec.exe", param) = 0) Then
+            ' 3010 means the install succeeded and a restart is required (not done due to /norestart).
+            Dim exitCode As Long = AuxFunctionsInstall.ExecProgram("msiexec.exe", param)
+            If (exitCode = 0 OrElse exitCode = 3010) Then
 
                 List_step.Items.Add(" UserIface installed")
                 List_step.Items.Add("")
@@ -318,7 +321,8 @@ Public Class InstallAll
 
             param &= "/norestart" ' do not restart after the install
 
-            If (AuxFunctionsInstall.ExecProgram("msiexec.exe", param) = 0) Then
+            Dim exitCode As Long = AuxFunctionsInstall.ExecProgram("msiexec.exe", param)
+            If (exitCode = 0 OrElse exitCode = 3010) Then
 
                 List_step.Items.Add(" PloterServ installed")
                 List_step.Items.Add("")
