@@ -38,6 +38,7 @@ Module InstallDriver
         Try
             HWinfo = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("HARDWARE\DESCRIPTION\SYSTEM\CentralProcessor\0", False)
             sIdentifier = HWinfo.GetValue("Identifier")
+            HWinfo.Close()
             If sIdentifier.Contains("x86") Then
                 sArq = "32"
                 Return True
@@ -62,7 +63,7 @@ Module InstallDriver
 
         Try
             sAux = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)
-            If Directory.Exists(sAux + " (x86)") Then
+            If sAux.EndsWith(" (x86)") OrElse Directory.Exists(sAux + " (x86)") Then
                 sArq = "64"
                 Return True
             Else
