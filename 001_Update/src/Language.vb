@@ -35,7 +35,7 @@ Module Language
         CB.Items.Add("Español")
         CB.Items.Add("Français")
         CB.Items.Add("Italiano")
-        CB.SelectedText = "English"
+        CB.SelectedItem = "English"
         Return 0
     End Function
 
