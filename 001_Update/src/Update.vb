@@ -114,11 +114,10 @@ Public Class Update
             RB_install.Checked = True
         End If
 
-        ' This block always runs after the restore above, so the final state is install when the
+        ' This block always runs after the restore above, so the restored choice is kept when the
         ' install folders exist. Otherwise install is disabled and uninstall is preselected.
         If AuxPath.InstallFoldersExists Then
             RB_install.Enabled = True
-            RB_install.Checked = True
         Else
             RB_install.Enabled = False
             RB_uninstall.Checked = True
