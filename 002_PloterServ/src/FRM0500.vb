@@ -53,8 +53,10 @@ Public Class FRM0500
             bModif = False
             CarregaIdioma()
         Catch ex As Exception
-
+            iRes = -1
         End Try
+
+        init = iRes
     End Function
 
     ''' <summary>
@@ -204,7 +206,7 @@ Public Class FRM0500
 
             Exit Sub
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, getText(99, False))
         End Try
     End Sub
 
