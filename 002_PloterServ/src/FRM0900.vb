@@ -58,8 +58,10 @@ Public Class FRM0900
         Try
             base.getServer(CMB0901.SelectedIndex).getListOfErrors(errors)
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Exit Sub
         End Try
-        ' Shown even when both calls failed; the window then lists nothing.
+        ' Shown even when the signal failed; a server with no error file lists nothing.
         frmlog.Load_errors(errors)
         frmlog.ShowDialog()
     End Sub
