@@ -42,8 +42,10 @@ Public Class FRM5000
             'https://msdn.microsoft.com/en-us/library/bb546085(v=vs.110).aspx
 
             Dim brd As Byte() = reader.ReadBytes(2)
-            If (brd Is Nothing) Then
+            If (brd Is Nothing OrElse brd.Length < 2) Then
                 tancaPipe()
+                Button_OK.Visible = True
+                Button_OK.Enabled = True
                 Exit Function
             End If
             ' Example: 103,5 shows "1 / 5", and a later 2,40 shows "2 / 5" with the bar at 40.
@@ -95,10 +97,16 @@ Public Class FRM5000
         tancaPipe()
         Me.Close()
     End Sub
+
+    Private Sub FRM5000_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        TMR5000.Enabled = False
+        If (reader IsNot Nothing) Then reader.Close()
+        If (pipeClient IsNot Nothing) Then pipeClient.Dispose()
+    End Sub
     Private Sub tancaPipe()
         ' The timer stops first so no later Tick reads from the closed reader.
         TMR5000.Enabled = False
-        reader.Close()
+        If (reader IsNot Nothing) Then reader.Close()
 
         pipeClient.Close()
         pipeClient.Dispose()
@@ -112,23 +120,30 @@ Public Class FRM5000
         Dim timeout As Integer = 0
         Try
             pipeClient = New NamedPipeClientStream(".", "\" & pipeName, PipeDirection.In, PipeOptions.None)
-            TMR5000.Enabled = True
-            pipeClient.Connect(3000)
+            Try
+                pipeClient.Connect(3000)
+            Catch tex As TimeoutException
+            End Try
             If (pipeClient.IsConnected = False) Then
                 ' second chance
                 ListProcess.Items.Add("RETRY CONNECTION")
-                pipeClient.Connect(8000)
+                Try
+                    pipeClient.Connect(8000)
+                Catch tex As TimeoutException
+                End Try
             End If
             If (pipeClient.IsConnected = True) Then
                 ' The reader must be assigned before DoEvents, which can run a queued Tick that
                 ' reads from it.
                 reader = New BinaryReader(pipeClient)
+                TMR5000.Enabled = True
                 Application.DoEvents()
             Else
                 ' OK is shown so the window can still be closed without a connection.
                 ListProcess.Items.Add("CANNOT CONNECT")
                 TMR5000.Enabled = False
                 Button_OK.Visible = True
+                Button_OK.Enabled = True
 
             End If
         Catch ex As Exception
