@@ -425,9 +425,9 @@ Module FZCom
                             Case 0
                                 ReturnValue = "Windows Vista"
                             Case 1
-                                ReturnValue = "Windows 8"
-                            Case 2
                                 ReturnValue = "Windows 7"
+                            Case 2
+                                ReturnValue = "Windows 8"
                         End Select
                 End Select
 
@@ -500,7 +500,7 @@ Module FZCom
             ' A path that does not contain FileZilla Server, in any letter case, must be
             ' confirmed. Answering No returns 4 without saving the settings.
             If ( Not sFileZillaPath.ToUpper().Contains("FileZilla Server".ToUpper()) ) And ( Not string.Compare(sFileZillaPath, "") = 0 ) Then
-                If MsgBox("FileZilla Server location is correct?" & vbNewLine & vbNewLine & getProgSettings.getFilezillaPath & vbNewLine, MsgBoxStyle.YesNo) = MsgBoxResult.No Then
+                If MsgBox("FileZilla Server location is correct?" & vbNewLine & vbNewLine & sFileZillaPath & vbNewLine, MsgBoxStyle.YesNo) = MsgBoxResult.No Then
                     Return 4
                 End If
 
@@ -528,7 +528,7 @@ Module FZCom
             If ( nRes = 0 ) Then
                 Dim aFTP As New oFZUser
 
-                nErr = aFTP.addServerIdtoFZxml("user", "user", "11111")
+                nErr = aFTP.addServerIdtoFZxml(FTPuser, FTPpw, UWPid)
 
                 nRes = Users(vFZUsrs)
             End If
@@ -639,7 +639,7 @@ Module FZCom
             xFZServerDoc.Load(sFileZillaPath & "\" & XML_FILE)
             'Recupera el User
             xNode = xFZServerDoc.SelectSingleNode("/FileZillaServer/Users/User[@Name=" & XPathLiteral(sUser) & "]")
-            FZCom.loadUser(xNode, o)
+            nRes = FZCom.loadUser(xNode, o)
         Catch ex As Exception
             nRes = 26
             setLastCodeError(OBJECTE + 10)
@@ -812,7 +812,7 @@ Module FZCom
                         End If
 
                         If xDoc IsNot Nothing Then
-                            nRes = CreateNodeText(oFZ, sNode)
+                            If nRes = 0 Then nRes = CreateNodeText(oFZ, sNode)
                             xDocF.InnerXml = sNode
                             xDoc.AppendChild(xDocF)
                         Else
@@ -909,6 +909,8 @@ Module FZCom
             setLastCodeError(OBJECTE + 27)
             RestartServer = 38
         End Try
+
+        If oProcess IsNot Nothing Then oProcess.Dispose()
     End Function
 
 #End Region
