@@ -52,10 +52,11 @@ Public NotInheritable Class StartScreen
             Dim tTarget As String
 
             shortCutPath = System.Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
-            tTarget = System.Environment.SystemDirectory + "\runas.exe /user:Administrator /savecred """ + sAppPath + "\PloterServ.exe"""
+            tTarget = System.Environment.SystemDirectory + "\runas.exe"
 
             shellLink = CType(Wsh.CreateShortcut(shortCutPath + "\PloterServ ADMIN.lnk"), IWshShortcut)
             shellLink.TargetPath = tTarget
+            shellLink.Arguments = "/user:Administrator /savecred """ + sAppPath + "\PloterServ.exe"""
             shellLink.IconLocation = sAppPath + "\logo.ico"
             shellLink.Save()
 

@@ -17,6 +17,7 @@ Namespace IWshRuntimeLibrary
     Public Class IWshShortcut
         Private sFullName As String
         Public TargetPath As String = ""
+        Public Arguments As String = ""
         Public Description As String = ""
         Public IconLocation As String = ""
 
@@ -32,7 +33,7 @@ Namespace IWshRuntimeLibrary
 
         Public Sub Save()
             File.WriteAllLines(sFullName.Replace("\"c, Path.DirectorySeparatorChar), _
-                               {"[Shortcut]", "TargetPath=" & TargetPath, "Description=" & Description, "IconLocation=" & IconLocation})
+                               {"[Shortcut]", "TargetPath=" & TargetPath, "Arguments=" & Arguments, "Description=" & Description, "IconLocation=" & IconLocation})
         End Sub
     End Class
 
