@@ -84,6 +84,7 @@ Module XMLDataFiles
             If carrega Is Nothing Then
                 makeTreeStructure(sFileName)
                 XMLTree.Load(sFileName)
+                carrega = XMLTree.SelectSingleNode(XML_ROOT)
             End If
         Catch ex As Exception
             makeTreeStructure(sFileName)
@@ -103,7 +104,7 @@ Module XMLDataFiles
             nConfig = XmlDocument.SelectSingleNode("RENNEREN/" + XML_CAT_CONFIG)
             ' The whole CONFIG section is rebuilt, so any child element not written below is
             ' dropped from the file.
-            nRoot.RemoveChild(nConfig)
+            If Not nConfig Is Nothing Then nRoot.RemoveChild(nConfig)
 
             nConfig = XmlDocument.CreateElement(XML_CAT_CONFIG)
             nRoot.AppendChild(nConfig)
@@ -187,7 +188,7 @@ Module XMLDataFiles
             Try
                 o.setPassAdmin(secur.DesEncripta(Trim(XMLDocument.SelectSingleNode("RENNEREN/CONFIG/ADMIN_PASS").InnerText)))
             Catch ex As Exception
-                o.setPassAdmin(secur.DesEncripta(Trim("admin")))
+                o.setPassAdmin("admin")
             End Try
             Try
                 o.setWidth(XMLDocument.SelectSingleNode("RENNEREN/CONFIG/WIDTH").InnerText)
@@ -306,6 +307,7 @@ Module XMLDataFiles
         nRoot = xDocument.SelectSingleNode(XML_ROOT)
         If nRoot Is Nothing Then
             makeTreeStructure(sServerPath + ctePath.__SUFIX_FILENAME_PARS)
+            xDocument.Load(sServerPath + ctePath.__SUFIX_FILENAME_PARS)
         End If
 
         nRest = xDocument.SelectSingleNode("RENNEREN/" + XML_CAT_RESTRIC)
@@ -394,6 +396,7 @@ Module XMLDataFiles
         nRoot = xDocument.SelectSingleNode(XML_ROOT)
         If nRoot Is Nothing Then
             makeTreeStructure(sServerPath + ctePath.__SUFIX_FILENAME_PARS)
+            xDocument.Load(sServerPath + ctePath.__SUFIX_FILENAME_PARS)
         End If
 
         nTimers = xDocument.SelectSingleNode("RENNEREN/" + XML_CAT_TIMERS)
