@@ -326,7 +326,7 @@ Public Class frmDFU
 
             End If
         Catch ex As Exception
-
+            MsgBox("Cannot send UWP settings.")
         End Try
     End Sub
     Private Sub ButtonPathE2PROMup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPathE2PROMup.Click
@@ -367,7 +367,7 @@ Public Class frmDFU
             PictureBoxViewStatus.Visible = False
             ButtonGetFirmware.Enabled = True
         Catch ex As Exception
-
+            ButtonGetFirmware.Enabled = True
             MsgBox("Firmware not uploaded")
         End Try
     End Sub
@@ -567,8 +567,9 @@ Public Class frmDFU
             Catch ex As Exception
                 'Could not open the file so it's currently used or it does not exist. 
                 'Just catch the error
-                MyFile.Close()
-                MyFile.Dispose()
+                If MyFile IsNot Nothing Then MyFile.Close()
+                If MyFile IsNot Nothing Then MyFile.Dispose()
+                Return -1
             End Try
 
             'Now it doesn't exist or it's currently used by another process or user
@@ -671,6 +672,7 @@ Public Class frmDFU
             If String.Compare(TxtPathSendFile.Text, String.Empty) = 0 Then
 
                 MsgBox("Select a file", MsgBoxStyle.Information, "File")
+                Return
 
             ElseIf System.IO.File.Exists(TxtPathSendFile.Text) Then
                 err = _fwMan.downPlugin(serverName, TxtPathSendFile.Text)
@@ -680,6 +682,7 @@ Public Class frmDFU
 
             Else
                 MsgBox("File doesn't exist", MsgBoxStyle.Information, "File")
+                Return
 
             End If
 
