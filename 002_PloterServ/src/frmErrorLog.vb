@@ -71,7 +71,10 @@ Public Class frmErrorLog
         Catch ex As Exception
             MsgBox("Error sending email.", MsgBoxStyle.OkOnly, "Email report")
 
-            Return 0
+            Return 1
+        Finally
+            SMTP.Dispose()
+            myMail.Dispose()
         End Try
     End Function
     Private Function sendmailOutlook(ByVal sendto As String, ByVal subject As String, ByVal text As String) As Integer
@@ -100,7 +103,7 @@ Public Class frmErrorLog
         Catch ex As Exception
             MsgBox("Error sending email.", MsgBoxStyle.OkOnly, "Email report")
 
-            Return 0
+            Return 1
         End Try
     End Function
 
