@@ -25,6 +25,7 @@ Public Class frmTimingFW
         LST5000.Items.Add("Start")
         Button_OK.Enabled = False
         Button_OK.Visible = False
+        Return True
     End Function
     ''' <summary>
     ''' Creates and connect the pipe
@@ -83,7 +84,7 @@ Public Class frmTimingFW
             'https://msdn.microsoft.com/en-us/library/bb546085(v=vs.110).aspx
 
             Dim brd As Byte() = sr.ReadBytes(2)
-            If (brd Is Nothing) Then
+            If (brd Is Nothing OrElse brd.Length < 2) Then
                 ClosePipe()
                 Exit Function
             End If
@@ -91,11 +92,15 @@ Public Class frmTimingFW
             ' and bar value, and 101 carries a message of length brd(1).
             If (brd(0) = 103) Then ' G inici indicant numero de fase a zero
                 num_fases = brd(1)
-                LBL5000.Text = "1 / " & brd(1)
-                LBL5000.Visible = True
+                Me.Invoke(New MethodInvoker(Sub()
+                                                LBL5000.Text = "1 / " & brd(1)
+                                                LBL5000.Visible = True
+                                            End Sub))
             ElseIf (brd(0) > 0 And brd(0) <= 100) Then ' Percentatge un y el pas actual
-                LBL5000.Text = (brd(0) & " / ") & num_fases
-                PGB5000.Value = brd(1)
+                Me.Invoke(New MethodInvoker(Sub()
+                                                LBL5000.Text = (brd(0) & " / ") & num_fases
+                                                PGB5000.Value = brd(1)
+                                            End Sub))
             ElseIf (brd(0) = 101) Then ' message a mostrar
 
                 Dim dataBuffer As Byte() = sr.ReadBytes(brd(1))
@@ -104,16 +109,20 @@ Public Class frmTimingFW
                 ' --- Posa en marxa el ascii switch
                 sMessageDataReceived = Com_Str_Thread.GetString(dataBuffer, 0, brd(1))
 
-                LST5000.Items.Add(sMessageDataReceived)
+                Me.Invoke(New MethodInvoker(Sub() LST5000.Items.Add(sMessageDataReceived)))
             ElseIf (brd(0) <= 0) Then
                 ClosePipe()
                 ' ha acabat. mostrem el butto
-                Button_OK.Visible = True
-                Button_OK.Enabled = True
+                Me.Invoke(New MethodInvoker(Sub()
+                                                Button_OK.Visible = True
+                                                Button_OK.Enabled = True
+                                            End Sub))
                 Return 0
             End If
+            Return brd(0)
 
         Catch ex As Exception
+            ClosePipe()
             Return -1
         End Try
     End Function
@@ -139,7 +148,9 @@ Public Class frmTimingFW
 
         ' The pipe is read only after creation and connection both succeeded.
         iRes = CreateAndInitPipe(e)
-        LST5000.Items.Add(e.Result.ToString)
+        If (e.Result IsNot Nothing) Then
+            Me.Invoke(New MethodInvoker(Sub() LST5000.Items.Add(e.Result.ToString)))
+        End If
 
         If (iRes = 0) Then
             ReadPipeProcess()
