@@ -21,6 +21,7 @@ Class fwMan
         Dim retCode As Integer
         Dim pInf As New ProcessStartInfo
         Try
+            If pProc IsNot Nothing Then pProc.Dispose()
             pProc = New Process
 
             ' This changes the working directory of the whole application, not only this call. The
@@ -73,7 +74,7 @@ Class fwMan
                                  , Optional ByVal hide As Boolean = True) As Integer
         Dim pp As New oPars
         XMLDataFiles.recoveryConfig(pp, sDataPath & SW & PLOTERS & "\" & sServer & CONF & "\" & PARSXML)
-        Dim Args As String = """UPDATE_FRM""" & "\" & sServer & _
+        Dim Args As String = """UPDATE_FRM"" """ & sDataPath & SW & PLOTERS & "\" & sServer & _
                              """ """ & FIRMWARE_LOADER_FILE & _
                              """ """ & sFirm & """ " & pp.getPort & " 0"
         Return SendProgram(Args, False, hide)
