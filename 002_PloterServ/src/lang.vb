@@ -16,7 +16,7 @@ Public Class lang
         Dim aMSG() As String
         Dim s As String
         Dim iPos As Integer = cte.ERR_NO_ERROR
-        Dim fic As System.IO.StreamReader
+        Dim fic As System.IO.StreamReader = Nothing
         Try
             ' Every form is rebuilt before reading, so texts from the previous language do not
             ' survive. The slot at MAX_NUM_FORMS stays Nothing.
@@ -47,6 +47,7 @@ Public Class lang
             fic.Close()
             LoadLang = cte.ERR_NO_ERROR
         Catch ex As System.Exception
+            If fic IsNot Nothing Then fic.Close()
             LoadLang = cte.ERR_FILE_NOT_EXITS
         End Try
 
@@ -75,14 +76,16 @@ Public Class lang
                     If System.IO.File.Exists(base.sAppPath & ctePath.LANG & ctePath.PROG & "\ENGLISH.LANG") Then
                         sPath = base.sAppPath & ctePath.LANG & ctePath.PROG & "\ENGLISH.LANG" 'carrega el lang
                         iRet = LoadLang(sPath)
+                    Else
+                        iRet = cte.ERR_FILE_NOT_EXITS
                     End If
                 End If
-                iRet = cte.ERR_FILE_NOT_EXITS
             End If
         Catch ex As System.Exception
             iRet = cte.ERR_NO_CONTROL_ERR
             Return iRet
         End Try
+        Return iRet
 
     End Function
 
@@ -95,7 +98,7 @@ Public Class lang
         Dim s As String
         Dim iPos As Integer
         Dim aMSG
-        Dim fic As System.IO.StreamReader
+        Dim fic As System.IO.StreamReader = Nothing
         On Error GoTo L0
         LoadLangMessages = cte.ERR_NO_ERROR
         fic = System.IO.File.OpenText(sNom)
@@ -113,6 +116,7 @@ Public Class lang
         fic.Close()
         Exit Function
 L0:
+        If fic IsNot Nothing Then fic.Close()
         LoadLangMessages = 2
         Exit Function
     End Function
@@ -141,14 +145,16 @@ L0:
                     If System.IO.File.Exists(base.sAppPath & ctePath.LANG & ctePath.MISS & "\ENGLISH.LANG") Then
                         sPath = base.sAppPath & ctePath.LANG & ctePath.MISS & "\ENGLISH.LANG" 'carrega el lang
                         iRet = LoadLangMessages(v, sPath)
+                    Else
+                        iRet = cte.ERR_FILE_NOT_EXITS
                     End If
                 End If
-                iRet = cte.ERR_FILE_NOT_EXITS
             End If
         Catch ex As System.Exception
             iRet = cte.ERR_NO_CONTROL_ERR
             Return iRet
         End Try
+        Return iRet
 
     End Function
 
@@ -175,12 +181,14 @@ L0:
         o = fic.CreateTextFile(ctePath.__PATH_FILENAME_SELECTED_PROG, 2)
         aMSG = ctePath.__PATH_DIR_INSTALL_LANG_PROG & "\" & sFileLang
         o.WriteLine(aMSG)
+        o.Close()
         o = Nothing
 
         'MISSATGES
         o = fic.CreateTextFile(ctePath.__PATH_FILENAME_SELECTED_MISS, 2)
         aMSG = ctePath.__PATH_DIR_INSTALL_LANG_MISS & "\" & sFileMsg
         o.WriteLine(aMSG)
+        o.Close()
         o = Nothing
 
         Call base.InitIdioma()
