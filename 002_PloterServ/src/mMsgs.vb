@@ -126,7 +126,7 @@ Friend Module mMsgs
         ' Error2Trasa(12, 5) maps to slot 12. Negative codes stay below 1000 and use the fallback
         ' slot.
         If (err >= 1000) Then
-            iPos = err / 1000
+            iPos = err \ 1000
         Else
             iPos = err
         End If
