@@ -7,7 +7,7 @@
 Friend Module mData
     Private Const OBJECTE As Integer = 1000
 #Region "PriVATE"
-    Private Declare Function IsNTAdmin Lib "advpack.dll" (ByVal dwReserved As Long, ByRef lpdwReserved As Long) As Long
+    Private Declare Function IsNTAdmin Lib "advpack.dll" (ByVal dwReserved As Integer, ByRef lpdwReserved As Integer) As Integer
 #End Region
 
 #Region "FUNCIONS PARAMETRES"
@@ -140,10 +140,10 @@ Friend Module mData
     ''' Si es administrador retorna True sinó retorna False
     ''' </remarks>
     Public Function isAdmin() As Boolean
-        Dim dwReserved As Long = 0
-        Dim lpdwReserved As Long = 0
+        Dim dwReserved As Integer = 0
+        Dim lpdwReserved As Integer = 0
 
-        ' The Long result is converted to Boolean, so any nonzero value gives True.
+        ' The Integer result is converted to Boolean, so any nonzero value gives True.
         Return IsNTAdmin(dwReserved, lpdwReserved)
 
     End Function
@@ -430,7 +430,7 @@ Friend Module mData
                 ' If the old folder is missing, a new folder is created under the new name. If
                 ' both the old and the new folder exist, nothing is renamed and 45 is returned.
                 If Not System.IO.Directory.Exists(sDirOld) Then
-                    AddPlotterFSFiles(sNewName)
+                    iError = AddPlotterFSFiles(sNewName)
                 ElseIf System.IO.Directory.Exists(sDirOld) And Not System.IO.Directory.Exists(sDirNew) Then
                     ' RenameDirectory takes only the new folder name, not a full path.
                     FileIO.FileSystem.RenameDirectory(sDirOld, sNewName)
@@ -470,7 +470,7 @@ Friend Module mData
                 ' This follows the same rule as RenamePlotterFSFiles. A missing old folder leads
                 ' to creating the new one, and if both exist the result is 45.
                 If Not System.IO.Directory.Exists(sDirOld) Then
-                    AddPlotterFSIncoming(sNewId)
+                    iError = AddPlotterFSIncoming(sNewId)
                 ElseIf System.IO.Directory.Exists(sDirOld) And Not System.IO.Directory.Exists(sDirNew) Then
                     FileIO.FileSystem.RenameDirectory(sDirOld, sNewId)
                 Else
@@ -499,7 +499,7 @@ Friend Module mData
         Try
             sDir = sDataPath & SW & INCOMING & "\" & sIdPlotter
             ' The incoming folder is deleted first. If that throws, the plotter folder is not
-            ' tried. Every exception is swallowed and the function returns 0.
+            ' tried. Any exception makes the function return 22.
             If System.IO.Directory.Exists(sDir) Then
                 System.IO.Directory.Delete(sDir, True)
             End If
@@ -510,8 +510,10 @@ Friend Module mData
             End If
 
         Catch ex As Exception
-
+            iError = 22
+            setLastCodeError(1004)
         End Try
+        Return iError
     End Function
 
     ''' <summary>
@@ -662,10 +664,15 @@ Module RegistryManager
     ''' <returns></returns>
     Public Function RunAtStartup(ByVal sName As String, ByVal get_set_del As Integer, Optional ByRef sInitPath As String = "") As Integer
 
-        Dim keyValueInt As Microsoft.Win32.RegistryKey
-        ' OpenSubKey asks for write access to the machine-wide Run key. It sits outside every Try
-        ' here, so a failure to open the key reaches the caller as an exception.
-        keyValueInt = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
+        Dim keyValueInt As Microsoft.Win32.RegistryKey = Nothing
+        ' OpenSubKey asks for write access to the machine-wide Run key. A failure to open the
+        ' key returns 2.
+        Try
+            keyValueInt = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
+        Catch ex As Exception
+            Return 2
+        End Try
+        Try
         Select Case get_set_del
             ' Any selector other than 1, 2 or 3 falls out of the Select and returns 0.
             Case 1
@@ -699,6 +706,9 @@ Module RegistryManager
                     Return NOERROR
                 End Try
         End Select
+        Finally
+            If keyValueInt IsNot Nothing Then keyValueInt.Close()
+        End Try
     End Function
 End Module
 
@@ -757,7 +767,7 @@ Public Module Initialize
                 Return -4
             End If
 
-            iOldServer = InitIdioma()
+            iError = InitIdioma()
             If iError <> 0 Then
                 MsgBox(getText(iError, True), MsgBoxStyle.Information, getText(99, False))
             End If
