@@ -9,7 +9,7 @@ Friend Module serverIface_info
         Try
             index = 0
             'Open file
-            Dim sw As System.IO.StreamWriter = System.IO.File.CreateText(sFileName)
+            Using sw As System.IO.StreamWriter = System.IO.File.CreateText(sFileName)
             'write text
             sw.WriteLine("--- SERVER IFACE ---")
             sw.WriteLine("--------------------")
@@ -93,6 +93,7 @@ Friend Module serverIface_info
             End While
 
             sw.Close()
+            End Using
 
             Return True
         Catch e As Exception
