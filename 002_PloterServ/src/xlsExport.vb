@@ -38,13 +38,13 @@ Module xlsExport
     Public Function LlegirFitxer(ByVal rs As Recordset, ByVal sPath As String) As Integer
         Dim iRes As Integer
         Dim sLine() As String
+        Dim objReader As StreamReader = Nothing
         Dim i As Integer
         iRes = 0
         i = 0
         Try
             Dim FILE_NAME As String = sPath
 
-            Dim objReader As StreamReader
             objReader = File.OpenText(FILE_NAME)
             Dim slinia As String
             Do While (objReader.EndOfStream = False)
@@ -66,6 +66,7 @@ Module xlsExport
             objReader.Close()
             iRes = 0
         Catch ex As Exception
+            If objReader IsNot Nothing Then objReader.Close()
             iRes = 5
             mMsgs.setLastCodeError(9002)
         End Try
@@ -192,6 +193,10 @@ Module xlsExport
             Catch ex As Exception
                 ' Any failure while formatting the header row or reading the file ends the report
                 ' with no message.
+                If (bolOpen = False) Then
+                    myExcel.DisplayAlerts = False
+                    myExcel.Quit()
+                End If
                 Exit Sub
             End Try
 
@@ -307,6 +312,11 @@ Module xlsExport
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Excel Report", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            If (bolOpen = False) Then
+                myExcel.DisplayAlerts = False
+                myExcel.Quit()
+            End If
         End Try
 
         mySheet = Nothing
