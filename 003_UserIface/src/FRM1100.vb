@@ -10,14 +10,15 @@ Public Class FRM1100
     End Function
 
     ''' <summary>
-    ''' Returns 0 when the divisor is valid, 12 when it is empty and 14 when it is not numeric; the
-    ''' first failing check wins.
+    ''' Returns 0 when the divisor is valid, 12 when it is empty and 14 when it is not numeric or
+    ''' does not fit in an Integer; the first failing check wins.
     ''' </summary>
     Private Function Comprova() As Integer
         Comprova = 0
 
         If Comprova = 0 AndAlso txtMag.Text = "" Then Comprova = 12 'Entra algun divisor
         If Comprova = 0 AndAlso Not IsNumeric(txtMag.Text) Then Comprova = 14    'Ha de ser numeric
+        If Comprova = 0 AndAlso (Math.Round(Val(txtMag.Text)) > Integer.MaxValue OrElse Math.Round(Val(txtMag.Text)) < Integer.MinValue) Then Comprova = 14
 
     End Function
     Public Sub setPars(ByVal loInfo As oInfoUp)
