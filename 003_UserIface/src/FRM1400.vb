@@ -246,6 +246,7 @@ Public Class FRM1400
 
         ExecutableProcess.WaitForExit()
         exitCode = ExecutableProcess.ExitCode
+        ExecutableProcess.Dispose()
         Return exitCode
     End Function
 #End Region
@@ -308,6 +309,7 @@ Public Class FRM1400
 
         End Try
 
+        Try
         Dim iComp As Int32 = 0
         Dim bRes As Boolean = False
 
@@ -471,8 +473,14 @@ Public Class FRM1400
             End If
         End If
 
-        frmResult.Close()
-        frmResult.Dispose()
+        If iComp = 0 Then
+            Return 1
+        End If
+        Return iResult
+        Finally
+            frmResult.Close()
+            frmResult.Dispose()
+        End Try
 
     End Function
 
@@ -605,7 +613,7 @@ Public Class FRM1400
             infResult.setLocalPath(sTargetDir & "\" & CompositionName.Text & _
              EXTENSION_PRERASTER)
 
-            Dim crop As Int32 = CInt(oComp.getcrop)
+            Dim crop As Int32 = If(CBool(oComp.getcrop), 1, 0)
             Dim opt As Int32 = 1
 
             Try
@@ -662,8 +670,8 @@ Public Class FRM1400
                         Me.Dispose()
                     End Try
                 End If
-            Else
-                ' Without bShow, the result is sent on directly with no dialog.
+            ElseIf iResult = 0 Then
+                ' Without bShow, a successful result is sent on directly with no dialog.
                 enviaFitxer(infResult)
             End If
 
@@ -824,8 +832,8 @@ Public Class FRM1400
                     If bRes Then
 
                         'Original file (normalized)
-                        FilesComposeList.Rows.Add(New String() {myDialog.FileNames(i), 1})
-                        FilesComposeList.Rows.Item(count + i).Tag = auxInfoUp
+                        Dim iRow As Integer = FilesComposeList.Rows.Add(New String() {myDialog.FileNames(i), 1})
+                        FilesComposeList.Rows.Item(iRow).Tag = auxInfoUp
                     Else
 
                         MsgBox("Can't add: " & myDialog.FileNames(i), MsgBoxStyle.Information)
@@ -858,7 +866,9 @@ Public Class FRM1400
         Dim iRet As Int32 = 0
 
         iCount = FilesComposeList.SelectedRows.Count()
-        FilesComposeList.Rows.RemoveAt(0)
+        For Each r As DataGridViewRow In FilesComposeList.SelectedRows
+            FilesComposeList.Rows.Remove(r)
+        Next
         FileNum.Text = CType(FileNum.Text, Integer) - iCount
     End Sub
 
@@ -912,6 +922,11 @@ Public Class FRM1400
         Dim listAuxInfo As New List(Of oInfoUp)
 
         Try
+            ' SaveSettings stores the separation as a number, so it is checked first.
+            If Not IsNumeric(CB_separation.Text) Then
+                MsgBox("Set separation.", MsgBoxStyle.Information, "")
+                Return
+            End If
             ' Settings are saved before composing, so the user's choices persist even if composing
             ' or printing fails.
             SaveSettings()
@@ -921,7 +936,10 @@ Public Class FRM1400
             Else
 
                 If (IsNumeric(PaperSize.Text)) Then
-                    makeOutput(False)
+                    If makeOutput(False) <> 0 Then
+                        MsgBox("Error in composition.", MsgBoxStyle.Information, "")
+                        Return
+                    End If
                     listAuxInfo.Add(infResult)
                     frmInfo.setPars(listAuxInfo)
                     frmInfo.Init(2)
@@ -937,6 +955,7 @@ Public Class FRM1400
             End If
         Catch ex As Exception
 
+            MsgBox("Error printing composition.", MsgBoxStyle.Information, "")
             frmInfo.Close()
             Me.Close()
             Me.Dispose()
