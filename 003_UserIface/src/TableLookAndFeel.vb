@@ -4,6 +4,9 @@ Imports System.Windows.Forms.Control
 
 Module TableLookAndFeel
     Dim myDataGrid As DataGridView
+    Private ReadOnly fontPrint As New Font("Arial", 7.6, FontStyle.Regular)
+    Private ReadOnly fontPrintItalic As New Font("Arial", 7.6, FontStyle.Italic)
+    Private ReadOnly fontMarca As New Font("Arial", 6.5, FontStyle.Regular)
 
     ''' <summary>
     ''' This must run before AddFile2Table, because the module keeps this grid and every later call
@@ -104,7 +107,7 @@ Module TableLookAndFeel
                     .Rows(i).Cells(j).Style.BackColor = Drawing.Color.DarkOrchid
                     .Rows(i).Cells(j).Style.ForeColor = Drawing.Color.Bisque
                     .Rows(i).Height = 13
-                    .Rows(i).Cells(j).Style.Font = New Font("Arial", 6.5, FontStyle.Regular)
+                    .Rows(i).Cells(j).Style.Font = fontMarca
                     .Rows(i).Cells(j).Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                     .Rows(i).Cells(j).Value = Trim(sText)
 
@@ -112,7 +115,7 @@ Module TableLookAndFeel
                     .Rows(i).Cells(j).Style.BackColor = Drawing.Color.LightGray
                     .Rows(i).Cells(j).Style.ForeColor = Drawing.Color.DarkOrchid
                     .Rows(i).Height = 13
-                    .Rows(i).Cells(j).Style.Font = New Font("Arial", 6.5, FontStyle.Regular)
+                    .Rows(i).Cells(j).Style.Font = fontMarca
                     .Rows(i).Cells(j).Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                     .Rows(i).Cells(j).Value = Trim(sText)
 
@@ -120,7 +123,7 @@ Module TableLookAndFeel
                     .Rows(i).Cells(j).Style.BackColor = Drawing.Color.LightGray
                     .Rows(i).Cells(j).Style.ForeColor = Drawing.Color.DarkOrchid
                     .Rows(i).Height = 13
-                    .Rows(i).Cells(j).Style.Font = New Font("Arial", 6.5, FontStyle.Regular)
+                    .Rows(i).Cells(j).Style.Font = fontMarca
                     .Rows(i).Cells(j).Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                     .Rows(i).Cells(j).Value = Trim(sText)
 
@@ -128,7 +131,7 @@ Module TableLookAndFeel
                     .Rows(i).Cells(j).Style.BackColor = Drawing.Color.LightGray
                     .Rows(i).Cells(j).Style.ForeColor = Drawing.Color.DarkOrchid
                     .Rows(i).Height = 13
-                    .Rows(i).Cells(j).Style.Font = New Font("Arial", 6.5, FontStyle.Regular)
+                    .Rows(i).Cells(j).Style.Font = fontMarca
                     .Rows(i).Cells(j).Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                     .Rows(i).Cells(j).Value = Trim(sText)
 
@@ -148,7 +151,7 @@ Module TableLookAndFeel
                         Case cte.ST_PRINTING
                             .Rows(i).Cells(j).Style.BackColor = Drawing.Color.AliceBlue
                             .Rows(i).Cells(j).Style.ForeColor = Drawing.Color.Green
-                            .Rows(i).Cells(j).Style.Font = New Font("Arial", 7.6, FontStyle.Regular)
+                            .Rows(i).Cells(j).Style.Font = fontPrint
                         Case cte.ST_WAIT_PRINT
                             .Rows(i).Cells(j).Style.BackColor = Drawing.Color.Beige
                             ' Every call from AddFile2Table passes True here, so rows drawn from
@@ -159,7 +162,7 @@ Module TableLookAndFeel
                                 .Rows(i).Cells(j).Style.ForeColor = Drawing.Color.Black
                             End If
 
-                            .Rows(i).Cells(j).Style.Font = New Font("Arial", 7.6, FontStyle.Regular)
+                            .Rows(i).Cells(j).Style.Font = fontPrint
 
                             ' This runs after Value is set, so it tests the new text. "100" means
                             ' unscaled and shows black; any other scale shows red.
@@ -190,11 +193,11 @@ Module TableLookAndFeel
                         Case cte.ST_WAIT_RASTER
                             .Rows(i).Cells(j).Style.BackColor = Drawing.Color.Gold
                             .Rows(i).Cells(j).Style.ForeColor = Drawing.Color.Black
-                            .Rows(i).Cells(j).Style.Font = New Font("Arial", 7.6, FontStyle.Regular)
+                            .Rows(i).Cells(j).Style.Font = fontPrint
                         Case cte.ST_OK_PRINT
                             .Rows(i).Cells(j).Style.BackColor = Drawing.Color.WhiteSmoke
                             .Rows(i).Cells(j).Style.ForeColor = Drawing.Color.RoyalBlue
-                            .Rows(i).Cells(j).Style.Font = New Font("Arial", 7.6, FontStyle.Italic)
+                            .Rows(i).Cells(j).Style.Font = fontPrintItalic
                     End Select
             End Select
         End With
