@@ -286,6 +286,7 @@ Module XMLDataFiles
                 ' not parse. In that case the other categories are written back empty.
                 makeTreeStructure(sFileName)
                 vXMLFile.Load(sFileName)
+                XmlRoot = vXMLFile.SelectSingleNode(XML_ROOT)
             End If
         Catch ex As Exception
             makeTreeStructure(sFileName)
@@ -294,7 +295,7 @@ Module XMLDataFiles
         End Try
 
         vXMLnode = vXMLFile.SelectSingleNode("RENNEREN_UIFACE/SERVERS")
-        XmlRoot.RemoveChild(vXMLnode)
+        If Not vXMLnode Is Nothing Then XmlRoot.RemoveChild(vXMLnode)
 
         ' The new category is appended last, so the order of categories in the file changes after
         ' a save. Every lookup is by name, so the order does not matter.
@@ -418,6 +419,7 @@ Module XMLDataFiles
             If XmlRoot Is Nothing Then
                 makeTreeStructure(sFileName)
                 vXMLFile.Load(sFileName)
+                XmlRoot = vXMLFile.SelectSingleNode(XML_ROOT)
             End If
         Catch ex As Exception
             makeTreeStructure(sFileName)
@@ -510,6 +512,7 @@ Module XMLDataFiles
             If XmlRoot Is Nothing Then
                 makeTreeStructure(sFileName)
                 vXMLFile.Load(sFileName)
+                XmlRoot = vXMLFile.SelectSingleNode(XML_ROOT)
             End If
         Catch ex As Exception
             makeTreeStructure(sFileName)
@@ -619,7 +622,7 @@ Module XMLDataFiles
     End Function
     ''' <summary>
     ''' Replaces PROGRAM with five values. CAD and DEBUG, which readProgramSettings reads, are not
-    ''' written here.
+    ''' taken from o; they are carried over from the previous PROGRAM when present.
     ''' </summary>
     Public Function saveProgramSettings(ByVal o As oProgSettings, ByVal sFileName As String) As Integer
         Dim vXMLProgram As XmlNode
@@ -634,6 +637,7 @@ Module XMLDataFiles
             If XmlRoot Is Nothing Then
                 makeTreeStructure(sFileName)
                 vXMLFile.Load(sFileName)
+                XmlRoot = vXMLFile.SelectSingleNode(XML_ROOT)
             End If
         Catch ex As Exception
             makeTreeStructure(sFileName)
@@ -643,6 +647,7 @@ Module XMLDataFiles
 
         vXMLProgram = vXMLFile.SelectSingleNode("RENNEREN_UIFACE/PROGRAM")
         If Not vXMLProgram Is Nothing Then XmlRoot.RemoveChild(vXMLProgram)
+        Dim vXMLOldProgram As XmlNode = vXMLProgram
 
         ' Only this part is guarded. A failure while loading or writing the skeleton above
         ' propagates to the caller.
@@ -654,6 +659,12 @@ Module XMLDataFiles
             vXMLProgram.AppendChild(addProperite(vXMLFile, XML_PROGRAM_DEALERWEB, o.getDealerWeb()))
             vXMLProgram.AppendChild(addProperite(vXMLFile, XML_PROGRAM_LANGUAGE, o.getLanguage()))
             vXMLProgram.AppendChild(addProperite(vXMLFile, XML_PROGRAM_UNITS, o.getUnits()))
+            If Not vXMLOldProgram Is Nothing Then
+                For Each sKeep As String In New String() {XML_PROGRAM_CAD, XML_DEBUG_PW}
+                    Dim vXMLKeep As XmlNode = vXMLOldProgram.SelectSingleNode(sKeep)
+                    If Not vXMLKeep Is Nothing Then vXMLProgram.AppendChild(vXMLKeep)
+                Next
+            End If
 
             vXMLFile.Save(sFileName)
             Return 0
@@ -719,6 +730,7 @@ Module XMLDataFiles
             If XmlRoot Is Nothing Then
                 makeTreeStructure(sFileName)
                 vXMLFile.Load(sFileName)
+                XmlRoot = vXMLFile.SelectSingleNode(XML_ROOT)
             End If
         Catch ex As Exception
             makeTreeStructure(sFileName)
