@@ -37,8 +37,7 @@ Module backUp
             Dim dtZero As New DateTime(dtNow.Year, dtNow.Month, dtNow.Day)
             Dim iFolderMS As Integer
             ' Integer conversion rounds the milliseconds. A day has at most 86,400,000 ms, so the
-            ' value fits. Two copies in the same millisecond get the same name, and File.Copy then
-            ' throws, giving -2.
+            ' value fits. If a copy with that name already exists, the next free number is used.
             iFolderMS = (dtNow - dtZero).TotalMilliseconds
 
             Dim sFullPath As String
@@ -47,6 +46,10 @@ Module backUp
             If Not System.IO.Directory.Exists(sFullPath) Then
                 System.IO.Directory.CreateDirectory(sFullPath)
             End If
+
+            While IO.File.Exists(sFullPath & "\" & iFolderMS)
+                iFolderMS += 1
+            End While
 
             ' sCopyName is set only after a successful copy.
             IO.File.Copy(sPath, sFullPath & "\" & iFolderMS)
@@ -66,14 +69,17 @@ Module backUp
             Dim asDateArray() As String
             Dim dtDir As DateTime
             For Each sDir In System.IO.Directory.GetDirectories(sRootPath)
-                as2DirParts = Split(sDir, "\")
-                asDateArray = Split(as2DirParts(as2DirParts.Count() - 1), ".")
-                ' Any subfolder not named as year.MM.dd throws here, which ends the purge with -1.
-                dtDir = New DateTime(CInt(asDateArray(0)), CInt(asDateArray(1)), CInt(asDateArray(2)))
-                ' dtDir is that day's midnight, so with iNumDays 0 even today's folder is deleted.
-                If (Now() - dtDir).TotalDays > iNumDays Then
-                    System.IO.Directory.Delete(sDir, True)
-                End If
+                Try
+                    as2DirParts = Split(sDir, "\")
+                    asDateArray = Split(as2DirParts(as2DirParts.Count() - 1), ".")
+                    ' Any subfolder not named as year.MM.dd throws here, and that folder is skipped.
+                    dtDir = New DateTime(CInt(asDateArray(0)), CInt(asDateArray(1)), CInt(asDateArray(2)))
+                    ' dtDir is that day's midnight, so with iNumDays 0 even today's folder is deleted.
+                    If (Now() - dtDir).TotalDays > iNumDays Then
+                        System.IO.Directory.Delete(sDir, True)
+                    End If
+                Catch exDir As Exception
+                End Try
             Next
         Catch ex As Exception
             Return -1
