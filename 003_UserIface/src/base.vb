@@ -95,9 +95,8 @@ Module base
         Catch e As Exception
             ' Any exception during start-up leaves transfers unavailable.
             trans.setDisponible(False)
-            If iErr <> 0 Then
-                iErr = 44
-            End If
+            iErr = 44
+            MsgBox(mMsgs.getText(iErr, True), MsgBoxStyle.Exclamation, mMsgs.getText(52, False))
 
         End Try
 
@@ -269,6 +268,9 @@ Module base
 
             oServers = New oConnections
             iErr = oServers.Init()
+            If iErr <> 0 Then
+                Return iErr
+            End If
 
             ' Creates an account for every configured connection name before the transfer layer is
             ' set up.
@@ -277,7 +279,7 @@ Module base
             next
 
 
-            ' The result returned is the one from trans.Init.
+            ' Once the connection list has started, the result returned is the one from trans.Init.
             iErr = trans.Init(oServers)
             FRM0600.serverTabInit(oServers)
 
@@ -354,6 +356,7 @@ Module base
         ' exit code.
         o.setPreRasterName(sAuxDir & "\" & sAuxName & EXTENSION_PRERASTER)
         iReturn = oProc.ExitCode ' segons resultat de la execució
+        oProc.Dispose()
         Return (iReturn = 0)
     End Function
 
@@ -400,6 +403,7 @@ Module base
             End Try
 
             iReturn = oProc.ExitCode ' segons resultat de la execució
+            oProc.Dispose()
 
             If mode_test Then
                 MsgBox("Preraster: return value is " & iReturn)
