@@ -17,7 +17,7 @@ Public Class clsExcelReport
         For Each Col As System.Windows.Forms.DataGridViewColumn In DGV.Columns
             'This function doesn't support Datagrid provided for hidden columns yet
             If Col.Visible = True Then
-                Dim myType As ADODB.DataTypeEnum
+                Dim myType As ADODB.DataTypeEnum = ADODB.DataTypeEnum.adVarWChar
                 If Col.ValueType Is GetType(Boolean) Then
                     myType = ADODB.DataTypeEnum.adBoolean
                 ElseIf Col.ValueType Is GetType(Byte) Then
@@ -35,15 +35,15 @@ Public Class clsExcelReport
                 ElseIf Col.ValueType Is GetType(Decimal) Then
                     myType = ADODB.DataTypeEnum.adCurrency
                 ElseIf Col.ValueType Is GetType(Date) Then
-                    myType = ADODB.DataTypeEnum.adDBDate
+                    myType = ADODB.DataTypeEnum.adDBTimeStamp
                 ElseIf Col.ValueType Is GetType(Char) Then
                     myType = ADODB.DataTypeEnum.adChar
                 ElseIf Col.ValueType Is GetType(String) Then
                     myType = ADODB.DataTypeEnum.adVarWChar
                 End If
-                ' Every field is appended as adVarWChar of size 500, whatever type the grid column
-                ' holds.
-                rs.Fields.Append(Col.Name, ADODB.DataTypeEnum.adVarWChar, 500)
+                ' Every field is appended with the type mapped from the grid column; the size 500
+                ' applies to text fields.
+                rs.Fields.Append(Col.Name, myType, 500, attributes)
             End If
         Next
         '*** END: Example users would have to change ***
@@ -102,7 +102,7 @@ Public Class clsExcelReport
         Try
             'Declare your workbook, add and delete some sheets
             xlsWb = xlsApp.Workbooks.Add
-            For i = 2 To xlsWb.Sheets.Count
+            For i = xlsWb.Sheets.Count To 2 Step -1
                 xlsWb.Sheets(i).Delete()
             Next
             xlsWs = xlsWb.Worksheets(1)
@@ -136,9 +136,8 @@ Public Class clsExcelReport
                 End If
                 '***END: This section would need users to change because it used a module that reads ADO connect string
             Catch
-                ' A failure while formatting or building the recordset skips the outer Catch, so
-                ' aborted stays empty.
-                GoTo CleanUp
+                ' A failure while formatting or building the recordset is passed to the outer Catch.
+                Throw
             End Try
 
             'What you see in rows above row 2 is the header of the worksheet
@@ -150,10 +149,12 @@ Public Class clsExcelReport
             '***BEGIN: This section may requires changes
             i = 0
             For Each Col As System.Windows.Forms.DataGridViewColumn In DGV.Columns
-                ' Cells are 1-based, so grid column 0 goes to sheet column 1 in header row 1.
-                xlsWs.Cells(r, i + 1) = Col.HeaderText.ToString()
-                xlsWs.Cells(r, i + 1).BorderAround(1, ColorIndex:=16, Weight:=2)
-                i = i + 1
+                If Col.Visible = True Then
+                    ' Cells are 1-based, so grid column 0 goes to sheet column 1 in header row 1.
+                    xlsWs.Cells(r, i + 1) = Col.HeaderText.ToString()
+                    xlsWs.Cells(r, i + 1).BorderAround(1, ColorIndex:=16, Weight:=2)
+                    i = i + 1
+                End If
             Next
             r = 2
 
@@ -269,14 +270,25 @@ Public Class clsExcelReport
                 End If
             End If
         Catch ex As Exception
-            ' The exception is kept, not rethrown, so the caller sees no error.
+            ' The exception is kept and rethrown after the cleanup below.
             aborted = ex
         End Try
 CleanUp:
+        'Excel that is not left to the user is closed here
+        Try
+            If bolOpen = False OrElse xlsApp.UserControl = False Then
+                xlsApp.DisplayAlerts = False
+                xlsApp.Quit()
+            End If
+        Catch
+        End Try
         'To release memory, drop the references once all is done
         xlsWs = Nothing
         xlsWb = Nothing
         xlsApp = Nothing
+        If aborted IsNot Nothing Then
+            Throw aborted
+        End If
     End Sub
 
 End Class
