@@ -157,6 +157,7 @@ Public Class cte
                 ' The path is base.sAppPath & "\conf" & "\ctes.txt". The separators come from
                 ' the leading backslashes in CONF and CTES.
                 fconsultes = IO.File.OpenText(nomf)
+                Try
                 While fconsultes.EndOfStream = False
                     l = fconsultes.ReadLine
                     ' Everything from the first '#' to the end of the line is dropped. So
@@ -211,7 +212,9 @@ Public Class cte
                     End If
                 End While
 
-                fconsultes.Close()
+                Finally
+                    fconsultes.Close()
+                End Try
                 fconsultes = Nothing
             End If
         Catch ex As Exception
