@@ -101,9 +101,9 @@ Public Class fotoZoom
         lUnitBytes = 20
         ' The last 20 bytes hold four records, each a tag byte plus a 4-byte single. They are read
         ' in the order ya, xb, xa, yb.
-        oStream1.Position = oBinarReader.BaseStream.Length - lUnitBytes
-
         Try
+            oStream1.Position = oBinarReader.BaseStream.Length - lUnitBytes
+
             ' xsup, ysup, xinf, yxinf
             x = oBinarReader.ReadByte()
             xn = oBinarReader.ReadSingle()
@@ -181,21 +181,21 @@ Public Class fotoZoom
         Dim win_y_min_prov As Integer = win_y_min
         Dim win_y_max_prov As Integer = win_y_max
 
-        ' Pixels are converted back with the span of the limiting axis, so x and y share one
-        ' scale. Example: imgX 1000, width 500, win_x_min 2000, x0 100 and xf 300 give a window
+        ' Pixels are converted back with the drawing scale rel, so x and y share one
+        ' scale. Example: rel 0.5, win_x_min 2000, x0 100 and xf 300 give a window
         ' from 2200 to 2600.
         If (rel_y < 0) Then
-            win_x_min = CInt(imgX / oPicBox.Width * x0 + win_x_min_prov)
-            win_y_min = CInt(imgX / oPicBox.Width * y0 + win_y_min_prov)
+            win_x_min = CInt(x0 / rel + win_x_min_prov)
+            win_y_min = CInt(y0 / rel + win_y_min_prov)
             ' Both ends are offset from the old minimum, which is why the old values were copied
             ' first.
-            win_x_max = CInt(imgX / oPicBox.Width * xf + win_x_min_prov)
-            win_y_max = CInt(imgX / oPicBox.Width * yf + win_y_min_prov)
+            win_x_max = CInt(xf / rel + win_x_min_prov)
+            win_y_max = CInt(yf / rel + win_y_min_prov)
         Else
-            win_x_min = CInt(imgY / oPicBox.Height * x0 + win_x_min_prov)
-            win_y_min = CInt(imgY / oPicBox.Height * y0 + win_y_min_prov)
-            win_x_max = CInt(imgY / oPicBox.Height * xf + win_x_min_prov)
-            win_y_max = CInt(imgY / oPicBox.Height * yf + win_y_min_prov)
+            win_x_min = CInt(x0 / rel + win_x_min_prov)
+            win_y_min = CInt(y0 / rel + win_y_min_prov)
+            win_x_max = CInt(xf / rel + win_x_min_prov)
+            win_y_max = CInt(yf / rel + win_y_min_prov)
         End If
 
         imgX = win_x_max - win_x_min
@@ -238,6 +238,9 @@ Public Class fotoZoom
 
     Public Sub RefreshImage()
         oPicBox.BackgroundImage = Nothing
+        If bmp IsNot Nothing Then bmp.Dispose()
+        If oPen IsNot Nothing Then oPen.Dispose()
+        If oPenFons IsNot Nothing Then oPenFons.Dispose()
         bmp = New Bitmap(oPicBox.Width, oPicBox.Height, Imaging.PixelFormat.Format32bppArgb)
         g = Graphics.FromImage(bmp)
         oPen = New Pen(Color.DarkOrchid, 1.0F)
@@ -381,6 +384,7 @@ Public Class fotoZoom
 
         ' Dibuixem el nou rectangle:
         g1.DrawRectangle(Pens.Red, xmin, ymin, ample, alt)
+        g1.Dispose()
         ' Refresquem el contenidor:
         oPicBox.Refresh()
 
@@ -392,6 +396,7 @@ Public Class fotoZoom
         Dim g1 As Graphics = Graphics.FromImage(oPicBox.Image)
         ' Ens carreguem el rectangle anterior:
         g1.Clear(Color.Transparent)
+        g1.Dispose()
         ' Refresquem el contenidor:
         oPicBox.Refresh()
     End Sub
