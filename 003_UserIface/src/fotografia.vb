@@ -93,9 +93,10 @@ Module fotografia
         Dim lAltBin As Long
         Dim iLen As Long
         Dim pen As Pen
+        Dim bmpAnt As System.Drawing.Bitmap = bmp
 
         sFitxer = lsName
-        Dim fstream As New FileStream(sFitxer, FileMode.Open)
+        Dim fstream As New FileStream(sFitxer, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
         Dim reader As New BinaryReader(fstream)
 
         Try
@@ -232,6 +233,7 @@ Module fotografia
             reader.Close()
             fstream.Close()
             g.Dispose()
+            pen.Dispose()
 
             ' The figure sits in BackgroundImage so zone lines drawn in pic.Image overlay it
             ' without rereading the file.
@@ -241,6 +243,9 @@ Module fotografia
             reader.Close()
             fstream.Close()
             g.Dispose()
+            If pen IsNot Nothing Then pen.Dispose()
+            If bmp IsNot Nothing AndAlso bmp IsNot bmpAnt Then bmp.Dispose()
+            bmp = bmpAnt
             DibuixaFigura = False
         End Try
     End Function
@@ -387,6 +392,7 @@ Module fotografia
         g.Clear(Color.Transparent)
         g.DrawLine(Pens.Green, ini1, 0, ini1, pic.Height)
         g.DrawLine(Pens.Red, fin1, 0, fin1, pic.Height)
+        g.Dispose()
         pic.Refresh()
 
     End Sub
@@ -432,6 +438,8 @@ Module fotografia
             i += LineSep
         Next i
 
+        g.Dispose()
+        pen.Dispose()
         pic.Refresh()
 
     End Sub
@@ -471,6 +479,8 @@ Module fotografia
             i += LineSep
         Next i
 
+        g.Dispose()
+        pen.Dispose()
         pic.Refresh()
 
     End Sub
