@@ -100,6 +100,7 @@ Public Class frmCalibrate
                 Button_Calibrate.Enabled = True
                 Button_SetDefault.Enabled = True
 
+                times = 0
                 TMR_Calibration.Stop()
                 ' After a successful calibration the fields are cleared, including the desired
                 ' sizes.
@@ -110,6 +111,7 @@ Public Class frmCalibrate
 
                 Button_Calibrate.Enabled = True
                 Button_SetDefault.Enabled = True
+                times = 0
                 TMR_Calibration.Stop()
 
             Case Else
@@ -256,7 +258,11 @@ Public Class frmCalibrate
             HeightDesired.Enabled = False
         End If
 
-        Call CreateHpglSquare(width, height, path)
+        If CreateHpglSquare(width, height, path) <> 0 Then
+            GB_Calibrate.Enabled = False
+            MsgBox("Error creating the calibration test file.")
+            Return
+        End If
 
         ' The temporary file is removed once it has been handed over. Delete errors are ignored.
         If SendToPrint(path) Then
@@ -367,6 +373,11 @@ Public Class frmCalibrate
                 End If
             End If
         Catch ex As Exception
+            MsgBox("Error on plotter calibration. Verify plotter connection and firmware version (3.0 minimum).")
+            Button_Calibrate.Enabled = True
+            Button_SetDefault.Enabled = True
+            LBL_CalibrateState.ForeColor = Color.Red
+            LBL_CalibrateState.Text = mMsgs.getText(CST_TXT.CALIBRATION_STATE_DEFAULT)
         End Try
     End Sub
 
