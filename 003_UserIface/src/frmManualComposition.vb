@@ -81,7 +81,9 @@ Public Class frmManualComposition
             ' Deletion must come first because the output is built from whatever remains in the
             ' folder.
             lRet = deleteNonSelectedFile() 'files that are no selected, must be deleted
-            FRM1400.makeOutputFromFolder(base.getServers.Actual.getPatternFolder, base.getCompSettings, base.getServers.Actual.getAutocomposeName, False)
+            If lRet = 0 Then
+                FRM1400.makeOutputFromFolder(base.getServers.Actual.getPatternFolder, base.getCompSettings, base.getServers.Actual.getAutocomposeName, False)
+            End If
         Catch ex As Exception
             MsgBox("Error in manual composition")
         End Try
