@@ -240,9 +240,8 @@ Module mData
 
         Try
             If (Directory.Exists(sDataPath & cte.LANG)) Then
-                ' Without the recursive flag Directory.Delete fails on a non-empty folder. The
-                ' message is shown and the folder stays.
-                Directory.Delete(sDataPath & cte.LANG)
+                ' The recursive flag removes the folder together with any files it still holds.
+                Directory.Delete(sDataPath & cte.LANG, True)
             End If
         Catch ex As Exception
             MsgBox("Error deleting old version lang" & vbCr, vbInformation, "Information")
@@ -256,6 +255,7 @@ Module mData
         Dim sL As String
         Dim a() As String
         Dim retorna As Integer = 0
+        Dim objReader As StreamReader = Nothing
 
         Try
             Dim sPath As String
@@ -263,7 +263,7 @@ Module mData
             sDir = sDataPath & cte.TMP & cte.HISTORIC
             sPath = sDir
 
-            Dim objReader As StreamReader = File.OpenText(sPath)
+            objReader = File.OpenText(sPath)
 
             While Not objReader.EndOfStream
                 sL = objReader.ReadLine()
@@ -296,6 +296,7 @@ Module mData
             objReader = Nothing
 
         Catch ex As Exception
+            If objReader IsNot Nothing Then objReader.Close()
             retorna = 21
         End Try
         Return retorna
@@ -580,8 +581,8 @@ Module mData
         Dim sr As StreamReader = File.OpenText(sPathR)
         j = 0
         Try
-            ' At most 9 lines are read. Keys match ignoring case, and unknown keys are skipped.
-            While j < 9 And Not sr.EndOfStream
+            ' At most 10 lines are read. Keys match ignoring case, and unknown keys are skipped.
+            While j < 10 And Not sr.EndOfStream
                 sL = sr.ReadLine()
                 a = Split(sL, ":", , CompareMethod.Binary)
                 ' Triples are min:max:default, the order SaveParametres writes. A short line
