@@ -121,9 +121,8 @@ Module mMsgs
         Dim pos As Integer
         Dim s As String
         If err >= 1000 Then
-            ' The division gives a Double, which is rounded when stored in an Integer. For
-            ' example, 44003 / 1000 = 44.003 becomes 44, but 44600 gives 45.
-            pos = err / 1000
+            ' Integer division truncates. For example, 44003 and 44600 both give 44.
+            pos = err \ 1000
         Else
             pos = err
         End If
