@@ -282,11 +282,11 @@ Public Class oAdvancedInfo
         Dim pl_23 As Boolean
         Dim pl_24 As Boolean
 
-        pl_20 = SetBooleanInfo(byteInfo, 75, 1)    '.65
-        pl_21 = SetBooleanInfo(byteInfo, 75, 2)    '.65
-        pl_22 = SetBooleanInfo(byteInfo, 75, 4)    '.65
-        pl_23 = SetBooleanInfo(byteInfo, 75, 8)    '.65
-        pl_24 = SetBooleanInfo(byteInfo, 75, 16)   '.65
+        pl_20 = SetBooleanInfo(byteInfo, 75, 0)    '.65
+        pl_21 = SetBooleanInfo(byteInfo, 75, 1)    '.65
+        pl_22 = SetBooleanInfo(byteInfo, 75, 2)    '.65
+        pl_23 = SetBooleanInfo(byteInfo, 75, 3)    '.65
+        pl_24 = SetBooleanInfo(byteInfo, 75, 4)    '.65
 
 
         Return (0)
@@ -343,11 +343,11 @@ Public Class oAdvancedInfo
         Dim pl_23 As Boolean
         Dim pl_24 As Boolean
 
-        pl_20 = SetBooleanInfo(byteInfo, 75, 1)
-        pl_21 = SetBooleanInfo(byteInfo, 75, 2)
-        pl_22 = SetBooleanInfo(byteInfo, 75, 4)
-        pl_23 = SetBooleanInfo(byteInfo, 75, 8)
-        pl_24 = SetBooleanInfo(byteInfo, 75, 16)
+        pl_20 = SetBooleanInfo(byteInfo, 75, 0)
+        pl_21 = SetBooleanInfo(byteInfo, 75, 1)
+        pl_22 = SetBooleanInfo(byteInfo, 75, 2)
+        pl_23 = SetBooleanInfo(byteInfo, 75, 3)
+        pl_24 = SetBooleanInfo(byteInfo, 75, 4)
 
         Return (0)
     End Function
