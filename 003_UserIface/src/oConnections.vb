@@ -407,8 +407,10 @@ Public Class oConnections
 	''' counts as valid and the selection returns to index 0.
 	''' </summary>
 	Public Function Guardar(ByVal AddOrDeleteOrModify As String) As Integer
-		If String.Compare(AddOrDeleteOrModify.ToUpper(), "modify".ToUpper()) = 0 Then Guardar = sndFile2Print.Sincronitzar()
+		Dim iSync As Integer = 0
+		If String.Compare(AddOrDeleteOrModify.ToUpper(), "modify".ToUpper()) = 0 Then iSync = sndFile2Print.Sincronitzar()
 		Guardar = NEWsaveServers(Me, sDataPath + CONF + CONFIGXML)
+		If Guardar = 0 And iSync <> 0 Then Guardar = iSync
 		bValid = True
 		iSel = 0
 
