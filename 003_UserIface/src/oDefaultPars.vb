@@ -50,6 +50,7 @@ Public Class oDefaultPars
 				iRes = readDefaults(Me, sAppPath + CONF + CONFIGXML)
 			End If
 		Catch ex As Exception
+			iRes = -1
 		End Try
 		' oExtensions is only created when the defaults loaded. Otherwise getExtensions returns
 		' Nothing, and getExtensionsMagnituds would raise NullReferenceException.
