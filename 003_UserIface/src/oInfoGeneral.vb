@@ -248,10 +248,10 @@ Public Class oInfoGeneral
     'used only from bytes2info() of derived class
     Public Function LenUni(ByVal src() As Byte, ByVal max As Integer) As Integer
         Dim i As Integer = 0
-        While Not (src(i) = 0) Or (Not (src(i + 1) = 0) And i < max - 2)
-            i += 1
+        While i < max - 1 AndAlso Not (src(i) = 0 And src(i + 1) = 0)
+            i += 2
         End While
-        Return i + 1
+        Return i
     End Function 'LenUni
 
 
