@@ -23,6 +23,7 @@ Public Module sndRENNERENFile
 	' Modal: this returns only after the dialog is closed.
 	oiGEn.ShowDialog()
 	End If
+	oiGEn.Dispose()
 	
 	End Function
 	
