@@ -66,10 +66,10 @@ Module AuxPath
                                 OsVersion = "Windows Vista"
 
                             Case 1
-                                OsVersion = "Windows 8"
+                                OsVersion = "Windows 7"
 
                             Case 2
-                                OsVersion = "Windows 7"
+                                OsVersion = "Windows 8"
 
                         End Select
 
