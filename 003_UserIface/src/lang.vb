@@ -67,6 +67,7 @@ Public Class lang
         CarregaLang = 0
         Exit Function
 ErrCarregaLang:
+        If objReader IsNot Nothing Then objReader.Close()
         CarregaLang = 23
 
     End Function
