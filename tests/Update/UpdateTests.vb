@@ -54,7 +54,7 @@ Public Class UpdateTests
     <Fact>
     Public Sub InstallAllRunsSixStepsWithoutFileZilla()
         Dim f As New InstallAll
-        f.init(False)
+        Assert.True(f.init(False))
         Assert.Equal("No errors", f.Lbl_errors.Text)
         Assert.Equal(100, f.ProgressInstall.Value)
         Assert.Equal("Windows Framework version installed. v4|Windows C++ Redistributable installed|Filezilla Server not used|UserIface installed|PloterServ installed|Certificate installed|Driver RENNEREN and DFU installed",
@@ -103,6 +103,14 @@ Public Class UpdateTests
         Directory.CreateDirectory(sMedia & "/share/Lordator/UserIface/1.0")
         Dim w As New Global.Update.Update
         w.Show()
+        ' back from the options to the start and on again, uninstall is still the choice
+        w.Button_Next_step0.PerformClick()
+        w.RB_uninstall.Checked = True
+        w.Button_Next_step1.PerformClick()
+        w.Button_Back_step2.PerformClick()
+        w.Button_Back_step1.PerformClick()
+        w.Button_Next_step0.PerformClick()
+        Assert.True(w.RB_uninstall.Checked)
         Dim log As String
         Using d As New Dialogs("OK", "Yes")
             log = Wizard(w.RB_uninstall, w, 2)

@@ -91,6 +91,14 @@ Public Class UserIfaceFileJobs
     <Fact>
     Public Sub J4_CompositionAddPreviewAndPrintReachesTheQueue()
         Dim c As UI.FRM1400 = Composicio("1600", "COMPO4", Fitxer("c4a.plt", 100, 50), Fitxer("c4b.plt", 60, 30))
+        ' Print with no separation asks for one and keeps the form
+        c.CB_separation.Text = ""
+        Using d As New Dialogs("OK")
+            c.ButtonPrint.PerformClick()
+            Assert.Single(d.Answered)
+        End Using
+        Assert.False(c.IsDisposed)
+        c.CB_separation.Text = "10"
         ' Preview: fusio composes both, FRM1200 shows it
         Prem.Dispara(c.PBPreview, "OnClick", EventArgs.Empty)
         Assert.Contains(Application.OpenForms.OfType(Of UI.FRM1200), Function(p) p.LBL_Name.Text = "COMPO4")

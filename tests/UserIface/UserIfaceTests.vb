@@ -135,9 +135,12 @@ Public Class UserIfaceJobs
         d.Show()
         Assert.Contains("ENGLISH.LANG", d.CBLanguage.Items.Cast(Of String))
         d.CBUnits.SelectedIndex = 1
+        ' the CAD setting, kept in the file only, is still there after the save
+        File.WriteAllText(UserIfaceStart.sData & "/conf/config.xml", Text.RegularExpressions.Regex.Replace(UserIfaceStart.ConfigXml, "<CAD>\s*</CAD>", "<CAD>QCAD</CAD>"))
         d.ButtonAccept.PerformClick()
         Assert.Equal("inch", UI.base.getProgSettings.getUnits)
         Assert.Contains("<UNITS>inch</UNITS>", UserIfaceStart.ConfigXml)
+        Assert.Contains("<CAD>QCAD</CAD>", UserIfaceStart.ConfigXml)
         Assert.Equal("inch", UI.unitConverter.getUnitats(0))
         Dim d2 As New UI.FRM0400
         d2.Show()
