@@ -1,7 +1,7 @@
 Imports PloterServ
 
 ''' <summary>
-''' PloterServ's jobs that need no running plotter server (issue 3), each through the code frmMain joins it to.
+''' PloterServ's jobs that need no running plotter server, each through the code frmMain joins it to.
 ''' </summary>
 Public Class PloterServJobs
     Implements IDisposable

@@ -1,7 +1,7 @@
 Imports PloterServ
 
 ''' <summary>
-''' PloterServ's jobs with running plotter servers (issue 4), against the pltserver stand-in copied into SW,
+''' PloterServ's jobs with running plotter servers, against the pltserver stand-in copied into SW,
 ''' then the rules they rest on.
 ''' </summary>
 Public Class PloterServServers

@@ -32,7 +32,7 @@ Public Class Prem
     End Sub
 End Class
 
-' File jobs of issue 7 and the rules they rest on.
+' File jobs and the rules they rest on.
 Public Class UserIfaceFileJobs
     Implements IClassFixture(Of PltServerStandIn), IDisposable
     Private ReadOnly f As UI.FRM0600 = UserIfaceStart.Main
