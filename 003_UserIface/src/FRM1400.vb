@@ -613,7 +613,7 @@ Public Class FRM1400
             infResult.setLocalPath(sTargetDir & "\" & CompositionName.Text & _
              EXTENSION_PRERASTER)
 
-            Dim crop As Int32 = If(CBool(oComp.getcrop), 1, 0)
+            Dim crop As Int32 = If(oComp.getcrop, 1, 0)
             Dim opt As Int32 = 1
 
             Try
