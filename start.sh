@@ -13,7 +13,7 @@ run=""
 case "$prog" in
   update) exec sh stubs/update/start.sh "$@" ;;
   ploterserv) eval exec $run env "'ProgramFiles(x86)=$PWD/stubs/filezilla/bin'" "PATH=$PWD/stubs/explorer:$PATH" \
-      mono 002_PloterServ/src/bin/Debug/net48/PloterServ.exe ;;
-  useriface) eval exec $run mono 003_UserIface/src/bin/Debug/net48/UserIface.exe ;;
+      mono PloterServ/src/bin/Debug/net48/PloterServ.exe ;;
+  useriface) eval exec $run mono UserIface/src/bin/Debug/net48/UserIface.exe ;;
   *) echo "usage: start.sh update|ploterserv|useriface" >&2; exit 2 ;;
 esac

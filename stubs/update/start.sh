@@ -7,5 +7,5 @@ media=${1:-/tmp/update-media}
 sh "$here/media.sh" "$media" "${2:-64}"
 cd "$media"
 export PATH="$media/bin:$PATH" MONO_REGISTRY_PATH="$media/registry" MONO_IOMAP=all
-run="mono $here/../../001_Update/src/bin/Debug/net48/Update.exe"
+run="mono $here/../../Update/src/bin/Debug/net48/Update.exe"
 if [ -n "$DISPLAY" ]; then exec $run; else exec xvfb-run -a $run; fi

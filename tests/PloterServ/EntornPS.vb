@@ -13,7 +13,7 @@ Public Class EntornPS
     Public ReadOnly sFZ As String = Path.Combine(sData, "FileZilla Server")
 
     Public Sub New(Optional ByVal sFZPath As String = Nothing)
-        Base.sAppPath = Path.Combine(sRepo, "002_PloterServ/src/bin/Debug/net48")
+        Base.sAppPath = Path.Combine(sRepo, "PloterServ/src/bin/Debug/net48")
         Base.sDataPath = sData
         Directory.CreateDirectory(Path.Combine(sData, "SW"))
         Directory.CreateDirectory(sFZ)

@@ -17,10 +17,10 @@ Public Class UserIfaceStart
     ' the built program's folder, where conf, lang, ICO and sw lie next to UserIface.exe
     Private Shared Function AppFolder() As String
         Dim d As New DirectoryInfo(AppContext.BaseDirectory)
-        While d IsNot Nothing AndAlso Not Directory.Exists(Path.Combine(d.FullName, "003_UserIface"))
+        While d IsNot Nothing AndAlso Not Directory.Exists(Path.Combine(d.FullName, "UserIface", "src"))
             d = d.Parent
         End While
-        Return Directory.GetDirectories(Path.Combine(d.FullName, "003_UserIface", "src", "bin"), "net48", SearchOption.AllDirectories)(0)
+        Return Directory.GetDirectories(Path.Combine(d.FullName, "UserIface", "src", "bin"), "net48", SearchOption.AllDirectories)(0)
     End Function
 
     Public Shared ReadOnly Property Main() As UI.FRM0600

@@ -1,5 +1,5 @@
 ''' <summary>
-''' PloterServ's rest of oProgSettings (the class is 003_UserIface/src/oProgSettings.vb): the FileZilla
+''' PloterServ's rest of oProgSettings (the class is UserIface/src/oProgSettings.vb): the FileZilla
 ''' folder and the test-mode password of RENNEREN/PROGRAM, saved to the config.xml of SW.
 ''' </summary>
 Partial Public Class oProgSettings
