@@ -499,7 +499,7 @@ Friend Module mData
         Try
             sDir = sDataPath & SW & INCOMING & "\" & sIdPlotter
             ' The incoming folder is deleted first. If that throws, the plotter folder is not
-            ' tried. Any exception makes the function return 22.
+            ' tried. Any exception makes the function return ERR_DEL_SERVER.
             If System.IO.Directory.Exists(sDir) Then
                 System.IO.Directory.Delete(sDir, True)
             End If
@@ -510,7 +510,7 @@ Friend Module mData
             End If
 
         Catch ex As Exception
-            iError = 22
+            iError = ERR_DEL_SERVER
             setLastCodeError(1004)
         End Try
         Return iError
