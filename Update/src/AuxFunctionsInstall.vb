@@ -41,6 +41,14 @@ Module AuxFunctionsInstall
 
 
     ''' <summary>
+    ''' A package install succeeded when its exit code is 0, or 3010: installed, with the restart that
+    ''' /norestart held back still to come.
+    ''' </summary>
+    Public Function InstallSucceeded(ByVal iExitCode As Double) As Boolean
+        Return iExitCode = 0 Or iExitCode = 3010
+    End Function
+
+    ''' <summary>
     ''' This runs the installer hidden and blocks until it exits. It returns the exit code, where 0
     ''' means success, or -1 when the process could not be started or waited on.
     ''' </summary>
@@ -307,7 +315,7 @@ Module AuxFunctionsInstall
                     End If
 
                     iExitCode = ExecProgram(sExecName, sArguments)
-                    If iExitCode = 0 Or iExitCode = 3010 Then
+                    If InstallSucceeded(iExitCode) Then
                         Return True
                     Else
                         MsgBox(iExitCode & ":  Error installing UserIface")
@@ -335,7 +343,7 @@ Module AuxFunctionsInstall
                         End If
 
                         iExitCode = ExecProgram(sExecName, sArguments)
-                        If iExitCode = 0 Or iExitCode = 3010 Then
+                        If InstallSucceeded(iExitCode) Then
                             Return True
                         Else
                             MsgBox(iExitCode & ":  Error installing UserIface")
@@ -379,7 +387,7 @@ Module AuxFunctionsInstall
                     End If
 
                     iExitCode = ExecProgram(sExecName, sArguments)
-                    If iExitCode = 0 Or iExitCode = 3010 Then
+                    If InstallSucceeded(iExitCode) Then
                         Return True
                     Else
                         Return False
@@ -406,7 +414,7 @@ Module AuxFunctionsInstall
                         End If
 
                         iExitCode = ExecProgram(sExecName, sArguments)
-                        If iExitCode = 0 Or iExitCode = 3010 Then
+                        If InstallSucceeded(iExitCode) Then
                             Return True
                         Else
                             Return False

@@ -253,9 +253,7 @@ Public Class InstallAll
 
             param &= "/norestart" ' do not restart after the install
 
-            ' 3010 means the install succeeded and a restart is required (not done due to /norestart).
-            Dim exitCode As Long = AuxFunctionsInstall.ExecProgram("msiexec.exe", param)
-            If (exitCode = 0 OrElse exitCode = 3010) Then
+            If (AuxFunctionsInstall.InstallSucceeded(AuxFunctionsInstall.ExecProgram("msiexec.exe", param))) Then
 
                 List_step.Items.Add(" UserIface installed")
                 List_step.Items.Add("")
@@ -321,8 +319,7 @@ Public Class InstallAll
 
             param &= "/norestart" ' do not restart after the install
 
-            Dim exitCode As Long = AuxFunctionsInstall.ExecProgram("msiexec.exe", param)
-            If (exitCode = 0 OrElse exitCode = 3010) Then
+            If (AuxFunctionsInstall.InstallSucceeded(AuxFunctionsInstall.ExecProgram("msiexec.exe", param))) Then
 
                 List_step.Items.Add(" PloterServ installed")
                 List_step.Items.Add("")
