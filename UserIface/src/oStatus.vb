@@ -89,8 +89,8 @@ Public Class oStatus
     End Sub
 
     ''' <summary>
-    ''' The buffer must hold at least 60 bytes, because timesLost and aux sit at NUM_MIS + 26 and +
-    ''' 27, that is 58 and 59.
+    ''' The buffer must hold at least 68 bytes: timesLost and aux sit at NUM_MIS + 26 and + 27, that
+    ''' is 58 and 59, and the incident bytes follow them at 60 to 67, where the struct keeps miss.
     ''' </summary>
     Public Sub Init(ByVal b() As Byte)
         Dim i As Integer
@@ -126,13 +126,13 @@ Public Class oStatus
         ttPlot.timesLost = b(NUM_MIS + 26)
         ttPlot.aux = b(NUM_MIS + 27)
 
-        ' Eight bytes of four 2-bit priorities fill all 32 slots. The low pair goes to the last
-        ' slot of each group of four: &HE4 for i = 0 gives miss(3)=0, miss(2)=1, miss(1)=2,
-        ' miss(0)=3. iNum counts the non-zero slots.
+        ' Eight bytes of four 2-bit priorities, from byte 60, fill all 32 slots. The low pair goes
+        ' to the last slot of each group of four: &HE4 for i = 0 gives miss(3)=0, miss(2)=1,
+        ' miss(1)=2, miss(0)=3. iNum counts the non-zero slots.
         i = 0
         iNum = 0
         While i < 8
-            bb = b(i + 18)
+            bb = b(i + 60)
             For liBit = 0 To 3
                 ttPlot.miss(4 * (i + 1) - liBit - 1) = CByte(bb And 3)
                 If (bb And 3) <> 0 Then iNum += 1

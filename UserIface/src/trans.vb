@@ -409,6 +409,8 @@ Module trans
             While iBytesRead < mySize And bNoError
                 If sock.Poll(-1, Net.Sockets.SelectMode.SelectRead) Then
                     iPacketSize = sock.Receive(byteArray, mySize - iBytesRead, Net.Sockets.SocketFlags.None)
+                    ' A readable socket that gives no bytes has been closed by the server.
+                    If iPacketSize = 0 Then Return cte.ERR_CLIENT_RECV
                     CopyArray(byteArray, myBytes, iBytesRead, iPacketSize)
                     iBytesRead = iBytesRead + iPacketSize
                 Else
@@ -875,42 +877,49 @@ Module trans
             Return mMsgs.Error2Trasa(iErr, 6)
         End If
 
-        'envio la info
-        iActualnSend = sock.Send(infoBytes, oI.getSizeInfo(), Net.Sockets.SocketFlags.None)
-        If iActualnSend <> oI.getSizeInfo() Then
-            iErr = cte.ERR_CLIENT_SEND
-        End If
-
-        'rebo resposta
-        If iErr = cte.OK Then
-            iErr = RcvMsg(sock, sPath)
-        End If
-
-        If iErr <> cte.OK Then
-            tancar_connexio_Cua(sock)
-            nOpsEnCurs = nOpsEnCurs - 1
-            Return mMsgs.Error2Trasa(iErr, 7)
-        End If
-
-        iErr = proto2Msg(sPath)
-
-        If iErr = cte.OK Then
-            Dim sNewLocalPath As String = ""
-            backUp.addFile(oI.getLocalPath(), sNewLocalPath)
-            JobList.Add(oI.getJob(), oI.getName(), sNewLocalPath, cte.ST_WAIT_RASTER)
-            ' After a success reply, the server sends the queue state on this same connection, so
-            ' it must be read before the socket is closed.
-            iErr = LlegirActualitzaGeneric(sock, FRM0600)
-            tancar_connexio_Cua(sock)
-            nOpsEnCurs = nOpsEnCurs - 1
-            If iErr <> cte.OK Then
-                Return mMsgs.Error2Trasa(iErr, 8)
+        Try
+            'envio la info
+            iActualnSend = sock.Send(infoBytes, oI.getSizeInfo(), Net.Sockets.SocketFlags.None)
+            If iActualnSend <> oI.getSizeInfo() Then
+                iErr = cte.ERR_CLIENT_SEND
             End If
 
-        Else
+            'rebo resposta
+            If iErr = cte.OK Then
+                iErr = RcvMsg(sock, sPath)
+            End If
+
+            If iErr <> cte.OK Then
+                tancar_connexio_Cua(sock)
+                nOpsEnCurs = nOpsEnCurs - 1
+                Return mMsgs.Error2Trasa(iErr, 7)
+            End If
+
+            iErr = proto2Msg(sPath)
+
+            If iErr = cte.OK Then
+                Dim sNewLocalPath As String = ""
+                backUp.addFile(oI.getLocalPath(), sNewLocalPath)
+                JobList.Add(oI.getJob(), oI.getName(), sNewLocalPath, cte.ST_WAIT_RASTER)
+                ' After a success reply, the server sends the queue state on this same connection, so
+                ' it must be read before the socket is closed.
+                iErr = LlegirActualitzaGeneric(sock, FRM0600)
+                tancar_connexio_Cua(sock)
+                nOpsEnCurs = nOpsEnCurs - 1
+                If iErr <> cte.OK Then
+                    Return mMsgs.Error2Trasa(iErr, 8)
+                End If
+
+            Else
+                nOpsEnCurs = nOpsEnCurs - 1
+                Return mMsgs.Error2Trasa(iErr, 9)
+            End If
+        Catch e As Exception
+            ' A send or a queue refresh that throws ends the upload as a failed send.
+            tancar_connexio_Cua(sock)
             nOpsEnCurs = nOpsEnCurs - 1
-            Return mMsgs.Error2Trasa(iErr, 9)
-        End If
+            Return mMsgs.Error2Trasa(cte.ERR_CLIENT_SEND, 7)
+        End Try
     End Function
 
 

@@ -309,8 +309,7 @@ Module Plotter
         If p.Copia >= If(p.Tipus >= 0, p.Copies, 1) Then Acaba(p, 0)
     End Sub
 
-    ' The 92-byte state block (oStatus). Bytes 18..25 carry the incident bitmap only: ConPH1 stays under
-    ' 65536 and the cartridges sit in PH1 and PH4, so ConPH2/ConPH3 are 0.
+    ' The 92-byte state block (oStatus). Bytes 60..67 carry the incident bitmap.
     Function BlocEstat() As Byte()
         Dim b(91) As Byte
         Dim p As Fila = Imprimint()
@@ -332,7 +331,7 @@ Module Plotter
         b(56) = CByte(Math.Min(255, cua.FindAll(Function(x) x.Pendent).Count))
         b(59) = iCalib
         For s As Integer = 0 To 31
-            b(18 + s \ 4) = b(18 + s \ 4) Or CByte(miss(s) << (2 * (3 - s Mod 4)))
+            b(60 + s \ 4) = b(60 + s \ 4) Or CByte(miss(s) << (2 * (3 - s Mod 4)))
         Next
         Return b
     End Function

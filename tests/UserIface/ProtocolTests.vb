@@ -117,6 +117,8 @@ Public Class UserIfaceProtocol
         Dim estat(UI.base.getEstat.getSizeState - 1) As Byte
         BitConverter.GetBytes(1234).CopyTo(estat, 40)   ' paper width; printing, 37 %, copy 2 of 3, calibrated
         estat(52) = 1 : estat(54) = 37 : estat(55) = 3 : estat(57) = 1 : estat(59) = 6
+        BitConverter.GetBytes(500000).CopyTo(estat, 20)   ' ink used by cartridge 2; one incident, in slot 0
+        estat(60) = &H40
         Dim fila(151) As Byte
         Dim valors() As Integer = {4321, 7, 10, 90, 2, 3, 80, 75, 5000, 100, 50, 2, 3, 9}
         Buffer.BlockCopy(valors, 0, fila, 0, 56)
@@ -140,16 +142,32 @@ Public Class UserIfaceProtocol
             Assert.Equal({4321, 7, 10, 90, 2, 5, 80, 3, 75, 9, 1, 1, 100, 12}, Enumerable.Range(0, 14).Select(Function(i) BitConverter.ToInt32(rec, 4 * i)).ToArray)
             Assert.Equal("PEÇA", Text.Encoding.Unicode.GetString(rec, 116, 8))
             Assert.Equal({"4321", "op", "pw"}, {180, 308, 340}.Select(Function(i) Text.Encoding.ASCII.GetString(rec, i, 32).TrimEnd(Chr(0))).ToArray)
-        End Using
 
-        With UI.base.getEstat
-            Assert.Equal({1234, 1, 37, 3, 2, 2}, {.getWidth, .estat, .getProgressPrint, .getCopies, .getCopiesOk, .getCalibrationState})
-        End With
-        ' the row: speed at 28, line width at 48 (unlike oInfoUp); a partial waiting job gets "* "
-        With UI.trans.getLastPartialInfo(0)
-            Assert.Equal({4321, 7, 10, 90, 2, 3, 75, 3, UI.cte.ST_WAIT_PRINT}, {.getJob, .getPrio, .getMinX, .getMaxX, .getCopies, .getMirror, .getSpeed, .getLineWidth, .getServerState})
-            Assert.Equal({"* PEÇA", "op"}, {.getName, .getUser})
-        End With
+            With UI.base.getEstat
+                Assert.Equal({1234, 1, 37, 3, 2, 2, 1}, {.getWidth, .estat, .getProgressPrint, .getCopies, .getCopiesOk, .getCalibrationState, .Quants})
+            End With
+            ' the row: speed at 28, line width at 48 (unlike oInfoUp); a partial waiting job gets "* "
+            With UI.trans.getLastPartialInfo(0)
+                Assert.Equal({4321, 7, 10, 90, 2, 3, 75, 3, UI.cte.ST_WAIT_PRINT}, {.getJob, .getPrio, .getMinX, .getMaxX, .getCopies, .getMirror, .getSpeed, .getLineWidth, .getServerState})
+                Assert.Equal({"* PEÇA", "op"}, {.getName, .getUser})
+            End With
+
+            ' the server closes after "00" without the queue, or the queue cannot be kept (the
+            ' built-in list, when config.xml cannot be read): the upload ends with an error and
+            ' later operations still run
+            srv.Resta = {}
+            Dim k As UI.oConnection = Connexio(srv.iPort)
+            Dim t As Task(Of Integer) = Task.Run(Function() UI.trans.enviaFitxerGeneric(o, k))
+            Assert.True(t.Wait(10000))
+            Assert.NotEqual(0, t.Result)
+            UI.base.getServers.setValid(False)
+            Try
+                Assert.NotEqual(0, UI.trans.enviaFitxerGeneric(o, k))
+            Finally
+                UI.base.getServers.setValid(True)
+            End Try
+            Assert.True(UI.trans.isDisponible)
+        End Using
     End Sub
 
     <Fact>
