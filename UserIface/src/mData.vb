@@ -474,6 +474,19 @@ Module mData
                         codi = a(8)
                     End If
                 End If
+                lcta.setName(a(0))
+                lcta.setHost(a(1))
+                lcta.setPort(a(2))
+                lcta.setFTPUser(a(3))
+                lcta.setFTPPass(a(4))
+                lcta.setFTPPort(a(5))
+                lcta.setFTPRoot(a(6))
+                lcta.setCodePlotter(a(7))
+                lcta.setQueuePath(codi)
+                ' The old file has no queue timer or transfer system: they take the values that
+                ' NEWreadServers gives a server without them.
+                lcta.setTimerQueue(1500)
+                lcta.setFTPSystem("SIMPLE_TRANSFER")
                 c.Add(lcta)
                 poss = poss + 1
             End While

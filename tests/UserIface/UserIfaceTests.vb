@@ -63,6 +63,25 @@ Public Class UserIfaceJobs
         Assert.NotEqual(0, UI.trans.Actualitza(f))
         Assert.True(f.MenuStrip1.Enabled)
         f.DesactivaAuto()
+
+        ' an old version's servers file goes into config.xml field by field, then is removed
+        Dim sXml As String = UserIfaceStart.ConfigXml
+        Dim sOld As String = UserIfaceStart.sData & "/conf/servidors.txt"
+        File.WriteAllText(sOld, "OLD;127.0.0.1;9100;op;pw;2121;\;33333;" & UserIfaceStart.sData & "/q;" & vbCrLf)
+        Try
+            Using d As New Dialogs("OK")
+                UI.mData.FirstUse()
+                Assert.Empty(d.Answered)
+            End Using
+            Dim c As New UI.oConnections
+            UI.XMLDataFiles.NEWreadServers(c, UserIfaceStart.sData & "/conf/config.xml")
+            With c.GetThisConnection(0)
+                Assert.Equal({"OLD", "127.0.0.1", "9100", "op", "pw", "2121", "33333"}, {.getNom, .getHost, CStr(.getPort), .getFTPUser, .getFTPPass, CStr(.getFTPPort), .getCodePlotter})
+            End With
+            Assert.False(File.Exists(sOld))
+        Finally
+            File.WriteAllText(UserIfaceStart.sData & "/conf/config.xml", sXml)
+        End Try
     End Sub
 
     <Fact>
