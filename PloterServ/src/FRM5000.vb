@@ -1,8 +1,8 @@
 Imports System.IO.Pipes
 Imports System.IO
 ''' <summary>
-''' Client end of the progress pipe. Each timer tick reads one two-byte record: the first byte is
-''' the command and the second its argument.
+''' Client end of the progress pipe. Each timer tick takes one two-byte record once it has arrived:
+''' the first byte is the command and the second its argument.
 ''' </summary>
 Public Class FRM5000
     ' Pipes de comunicació
@@ -10,6 +10,7 @@ Public Class FRM5000
     Private reader As BinaryReader
     Private numberOfPhases = 0
     Private pipeName As String
+    Private pendingRead As Task(Of Byte())
 
 
     ''' <summary>
@@ -41,7 +42,11 @@ Public Class FRM5000
         Try
             'https://msdn.microsoft.com/en-us/library/bb546085(v=vs.110).aspx
 
-            Dim brd As Byte() = reader.ReadBytes(2)
+            ' The record is read off the UI thread, so the window stays live while the server pauses.
+            If pendingRead Is Nothing Then pendingRead = Task.Run(Function() reader.ReadBytes(2))
+            If Not pendingRead.IsCompleted Then Exit Function
+            Dim brd As Byte() = pendingRead.Result
+            pendingRead = Nothing
             If (brd Is Nothing OrElse brd.Length < 2) Then
                 tancaPipe()
                 Button_OK.Visible = True
