@@ -89,7 +89,7 @@ Module AuxPath
     ''' <summary>
     ''' Always returns 0, also after a caught exception; sAppPath then keeps whatever it held
     ''' before. On Vista, 7 and 8 every loaded user hive is scanned, and the loop stops at the first
-    ''' result that is not the empty string. Other systems leave sAppPath untouched.
+    ''' result that is neither Nothing nor empty. Other systems leave sAppPath untouched.
     ''' </summary>
     Public Function GetPathFromRegistry(ByRef sAppPath As String, ByVal sProgName As String) As Integer
         Dim err As Integer = 0
@@ -109,7 +109,7 @@ Module AuxPath
                         sKey = "HKEY_USERS\" + sUserKey + "\Software\" + sProgName
 
                         sAppPath = Microsoft.Win32.Registry.GetValue(sKey, "Install_Dir", "")
-                        If (String.Compare(sAppPath, "") = 0) Then
+                        If String.IsNullOrEmpty(sAppPath) Then
                         Else
                             Exit For
                         End If

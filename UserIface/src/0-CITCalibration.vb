@@ -47,7 +47,7 @@ Public Class PlotterCalibrationParam
     ''' by BitConverter. Bytes 0 to 3 are never read.
     ''' </summary>
     Function BytesToCalibrationParam(ByVal byteInfo() As Byte) As Integer
-        ' The buffer must be at least 54 bytes long, because the last read starts at index 50. A
+        ' The buffer must be at least 52 bytes long, because the last read starts at index 48. A
         ' shorter or null buffer throws before the remaining fields are set, and the fields
         ' already set keep their new values.
         setAngle(BitConverter.ToInt32(byteInfo, 4))
@@ -59,9 +59,9 @@ Public Class PlotterCalibrationParam
         setOverlap23(BitConverter.ToInt32(byteInfo, 28))
         setOverlap34(BitConverter.ToInt32(byteInfo, 32))
         setOffsetBid1(BitConverter.ToInt32(byteInfo, 36))
-        setOffsetBid2(BitConverter.ToInt32(byteInfo, 42))
-        setOffsetBid3(BitConverter.ToInt32(byteInfo, 46))
-        setOffsetBid4(BitConverter.ToInt32(byteInfo, 50))
+        setOffsetBid2(BitConverter.ToInt32(byteInfo, 40))
+        setOffsetBid3(BitConverter.ToInt32(byteInfo, 44))
+        setOffsetBid4(BitConverter.ToInt32(byteInfo, 48))
         ' Always returns 0. A failure surfaces only as an exception.
         Return 0
     End Function

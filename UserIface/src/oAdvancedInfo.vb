@@ -260,8 +260,9 @@ Public Class oAdvancedInfo
         setOpt_HoleCutter(Set2BitInfo(byteInfo, 15, 2))
 
         ' TIKET
-        Dim pl_6 As Integer = SetVariableInfo(byteInfo, 28)   'cm length
-        Dim pl_7 As Integer = SetVariableInfo(byteInfo, 32)  'hours  print
+        ' Only these two counters are named in the block; the others are not stored.
+        ServSaver_cmLength = SetVariableInfo(byteInfo, 28)   'cm length
+        ServSaver_hoursPrint = SetVariableInfo(byteInfo, 32)  'hours  print
         Dim pl_8 As Integer = SetVariableInfo(byteInfo, 36)
         'CONTADORES        
         Dim pl_9 As Integer = SetVariableInfo(byteInfo, 40)
@@ -322,8 +323,9 @@ Public Class oAdvancedInfo
         setOpt_GravityBrakeHard(SetBooleanInfo(byteInfo, 15, 0))
 
         ' TIKET
-        Dim pl_6 As Integer = SetVariableInfo(byteInfo, 28)   'cm length
-        Dim pl_7 As Integer = SetVariableInfo(byteInfo, 32)  'hours  print
+        ' Only these two counters are named in the block; the others are not stored.
+        ServSaver_cmLength = SetVariableInfo(byteInfo, 28)   'cm length
+        ServSaver_hoursPrint = SetVariableInfo(byteInfo, 32)  'hours  print
         Dim pl_8 As Integer = SetVariableInfo(byteInfo, 36)
         'CONTADORES        
         Dim pl_9 As Integer = SetVariableInfo(byteInfo, 40)
@@ -511,7 +513,7 @@ Public Class oAdvancedInfo
         Return (ServSaver_cmLength)
     End Function
 
-    Public Sub setSS_cmLenght(ByVal value As Boolean)
+    Public Sub setSS_cmLenght(ByVal value As Integer)
         ServSaver_cmLength = value
     End Sub
 
