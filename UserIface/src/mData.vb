@@ -483,10 +483,9 @@ Module mData
                 lcta.setFTPRoot(a(6))
                 lcta.setCodePlotter(a(7))
                 lcta.setQueuePath(codi)
-                ' The old file has no queue timer or transfer system: they take the values that
-                ' NEWreadServers gives a server without them.
-                lcta.setTimerQueue(1500)
-                lcta.setFTPSystem("SIMPLE_TRANSFER")
+                ' The old file has no queue timer or transfer system: they take the defaults.
+                lcta.setTimerQueue(cte.DEFAULT_TIMER_QUEUE)
+                lcta.setFTPSystem(cte.DEFAULT_FTP_TRANSFER)
                 c.Add(lcta)
                 poss = poss + 1
             End While
